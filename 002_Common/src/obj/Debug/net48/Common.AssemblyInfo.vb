@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("Common"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+c8c6bfed5a46cc05d342ebc155434aa700e0c59f"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+21df53b2c5273b8ac3bbff29910703045a511b1b"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("Common"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("Common"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
