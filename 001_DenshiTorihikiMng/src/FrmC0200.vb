@@ -245,6 +245,9 @@ Public Class FrmC0200
                 'バックアップmdbファイル作成
                 File.Copy(GlobalInfo.MdbFullPath_DataMdb, backupMdbPath_DataMdb, True)
                 File.Copy(GlobalInfo.MdbFullPath_UserMdb, backupMdbPath_UserMdb, True)
+                'バックアップmdbファイルの最適化
+                PrjCommonFunc.MdbCompact(backupMdbPath_DataMdb, wkMdbPath_DataMdb, ConnectionString_DataMdb)
+                PrjCommonFunc.MdbCompact(backupMdbPath_UserMdb, wkMdbPath_UserMdb, ConnectionString_UserMdb)
 
                 'バックアップフォルダに電子取引データ保存をコピーする
                 Dim denshiTorihikiDataFolder As String = Trim(GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH") & "")

@@ -36,6 +36,9 @@ Public Class FrmMain
                 End
             End If
 
+            '■システム初期化（ログ設定の読込、古いログと作業フォルダの削除）
+            PrjCommonFunc.systemInit(Me, Me.Name)
+
             '■接続先のMDB又はSQLサーバーの判定
             '【※】この処理では、他のサブルーチンの処理結果を元に処理をするのでこのタイミングで実施
             setHanteiSQLServerOrMDB()
@@ -1075,7 +1078,7 @@ Public Class FrmMain
 
         End Try
 
-        Return False
+        Return String.Empty
 
 
     End Function
