@@ -271,7 +271,7 @@ Public Class FrmC9900
         Using frm As New FrmA0100
             ' Registration and change open the same dialog, FrmA0100. Only gameMode differs
             ' between the two buttons.
-            frm.gameMode = EnumCommon.EditMode.Add
+            frm.gameMode = Enums.EditMode.addData
             Dim result As System.Windows.Forms.DialogResult = frm.ShowDialog(Me)
 
         End Using
@@ -286,7 +286,7 @@ Public Class FrmC9900
 
         'ユーザー登録画面
         Using frm As New FrmA0100
-            frm.gameMode = EnumCommon.EditMode.Update
+            frm.gameMode = Enums.EditMode.editData
             Dim result As System.Windows.Forms.DialogResult = frm.ShowDialog(Me)
 
         End Using

@@ -1148,11 +1148,11 @@ Public Class FrmMain
 
                         '基準としてバックアップのパスからドライブの最後に\を取り除く
                         Dim BACKUP_PATH_ROOT As String = Path.GetPathRoot(Trim(BACKUP_CHK_PATH & ""))
-                        ' For a drive root such as "C:\" the last backslash is the final
+                        ' For a drive root such as "C:\" (or "/") the last separator is the final
                         ' character, so the path is left unchanged. Otherwise the text after the
-                        ' last backslash is cut off. For example, a UNC root "\\srv\share" (last
+                        ' last separator is cut off. For example, a UNC root "\\srv\share" (last
                         ' backslash at index 5, last index 10) becomes "\\srv\".
-                        Dim BACKUP_PATH_ROOT_INDEX As Integer = BACKUP_PATH_ROOT.LastIndexOf("\")
+                        Dim BACKUP_PATH_ROOT_INDEX As Integer = BACKUP_PATH_ROOT.LastIndexOf(Path.DirectorySeparatorChar)
                         Dim BACKUP_PATH_ROOT_LAST As Integer = BACKUP_PATH_ROOT.Length - 1
 
                         If BACKUP_PATH_ROOT_INDEX = BACKUP_PATH_ROOT_LAST Then
@@ -1162,7 +1162,7 @@ Public Class FrmMain
 
                         '対象として電子取引ファイルの保存先パスからドライブの最後に\を取り除く
                         Dim DENSHI_CHOBO_SAVE_PATH_ROOT As String = Path.GetPathRoot(Trim(DENSHI_CHOBO_SAVE_PATH & ""))
-                        Dim DENSHI_CHOBO_SAVE_PATH_ROOT_INDEX As Integer = DENSHI_CHOBO_SAVE_PATH_ROOT.LastIndexOf("\")
+                        Dim DENSHI_CHOBO_SAVE_PATH_ROOT_INDEX As Integer = DENSHI_CHOBO_SAVE_PATH_ROOT.LastIndexOf(Path.DirectorySeparatorChar)
                         Dim DENSHI_CHOBO_SAVE_PATH_ROOT_LAST As Integer = DENSHI_CHOBO_SAVE_PATH_ROOT.Length - 1
 
                         If DENSHI_CHOBO_SAVE_PATH_ROOT_INDEX = DENSHI_CHOBO_SAVE_PATH_ROOT_LAST Then

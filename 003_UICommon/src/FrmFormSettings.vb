@@ -477,7 +477,7 @@ Public Class FrmFormSettings
     Private Function getXmlAttrValue(node As XmlNode, attrName As String) As String
         ' A missing attribute yields "". The list then shows ", " for size or position, and Val
         ' treats it as 0.
-        Dim attr As XmlAttribute = node.Attributes.Item(attrName)
+        Dim attr As XmlAttribute = node.Attributes(attrName)
         If attr Is Nothing Then
             Return ""
         End If
