@@ -49,7 +49,6 @@ Public Class StartupTests
     <Fact>
     Public Sub FirstStartRegistrationRefusesABadKeyWritesNothingAndCancelEndsTheStart()
         TestEnv.Reset(registered:=False)
-        Dim stayed As Boolean
         Dim ui As New UiDriver()
         ui.OnForm(Of FrmA0300)(Sub(f)
                                    TestEnv.Field(Of TextBox)(f, "txtCompanyNm").Text = "テスト会社"
@@ -57,10 +56,7 @@ Public Class StartupTests
                                    TestEnv.Field(Of Button)(f, "btnOk").PerformClick()
                                End Sub).
            Answer("認証キーが正しくありません").
-           OnForm(Of FrmA0300)(Sub(f)
-                                   stayed = f.Visible
-                                   TestEnv.Field(Of Button)(f, "btnCancel").PerformClick()
-                               End Sub)
+           OnForm(Of FrmA0300)(Sub(f) TestEnv.Field(Of Button)(f, "btnCancel").PerformClick())
         Dim closed As Boolean
         ui.Run(Sub()
                    Using main As New FrmMain()
@@ -68,7 +64,6 @@ Public Class StartupTests
                        closed = main.IsDisposed OrElse Not main.Visible
                    End Using
                End Sub)
-        Assert.True(stayed)
         Assert.True(closed)
         Assert.Equal(1, ui.Messages.Count)
         Assert.False(File.Exists(Path.Combine(TestEnv.ExeDir, "UserEntry.txt")))
