@@ -1554,14 +1554,14 @@ Public Class FrmB0120
         Dim strs() As String = Trim(txtAddDt.Text & "").Split(CChar(" "))
         If strs.Length > 0 Then
             data.D02RADDDT = CDate(strs(0)).ToString("yyyyMMdd")
-            data.D02RADDTM = CDate(strs(1)).ToString("HHmmss")
+            data.D02RADDTM = CDate(strs(strs.Length - 1)).ToString("HHmmss")
         End If
         data.D02RADDUSERID = Trim(txtAddUserId.Text & "")
         ' 更新日付
         Dim updts() As String = Trim(txtUpdateDt.Text & "").Split(CChar(" "))
         If updts.Length > 0 Then
             data.D02RUPDDT = CDate(updts(0)).ToString("yyyyMMdd")
-            data.D02RUPDTM = CDate(updts(1)).ToString("HHmmss")
+            data.D02RUPDTM = CDate(updts(updts.Length - 1)).ToString("HHmmss")
         End If
         data.D02RUPDUSERID = Trim(txtUpdUserId.Text & "")
 
