@@ -83,6 +83,11 @@ Public Class UiDriver
                     Messages.Add(f.Text & ": " & MessageText(f))
                 End If
             Next
+            If (Now - _started).TotalSeconds > TimeoutSeconds + 30 Then
+                ' The forms would not close: end the run rather than hang it.
+                Console.Error.WriteLine("UiDriver: forms left open, ending the run: " & String.Join(", ", forms.Select(Function(f) f.Text)))
+                Environment.Exit(2)
+            End If
             If (Now - _started).TotalSeconds > TimeoutSeconds OrElse _error IsNot Nothing Then
                 _timedOut = _error Is Nothing
                 For Each f In forms.AsEnumerable().Reverse()
