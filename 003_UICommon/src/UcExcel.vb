@@ -44,7 +44,7 @@ Public Class UcExcel
             For r As Integer = -1 To sheet.RowCount - 1
                 Dim row As New Dictionary(Of String, Object)
                 For Each c As Integer In cols
-                    row(c.ToString) = If(r < 0, sheet.Columns(c).Label, sheet.Cells(r, c).Value)
+                    row(c.ToString) = If(r < 0, HeaderText(sheet, c), sheet.Cells(r, c).Value)
                 Next
                 rows.Add(row)
             Next
@@ -52,6 +52,15 @@ Public Class UcExcel
             MiniExcelLibs.MiniExcel.SaveAs(dlg.FileName, rows, False, overwriteFile:=True)
         End Using
         Return True
+    End Function
+
+    ''' <summary>列見出し：画面と同じく、下の見出し行から空白でない最初の値（2段見出しの結合セルも）</summary>
+    Private Shared Function HeaderText(sheet As FarPoint.Win.Spread.SheetView, c As Integer) As String
+        For hr As Integer = sheet.ColumnHeader.RowCount - 1 To 0 Step -1
+            Dim v As String = Trim(sheet.ColumnHeader.Cells(hr, c).Value & "")
+            If v <> "" Then Return v
+        Next
+        Return ""
     End Function
 
 End Class
