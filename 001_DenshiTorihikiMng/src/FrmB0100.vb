@@ -244,12 +244,14 @@ Public Class FrmB0100
 
             '画面タイトル取得
             Dim frmT As Form = Me
-            ' frmT is this same form, so this also replaces the window title, including the
-            ' edition suffix added in formInit.
+            ' frmT is this same form: the title is the plain screen name for the export and is
+            ' put back afterwards, with the edition suffix added in formInit.
+            Dim title As String = frmT.Text
             frmT.Text = "電子取引一覧"
             If Me.btnExcel.SaveListToExcel(frmT, spdMain_Sheet1, False) Then
                 UICommon.MsgUtility.ShowInfoMessage(Me, "保存が完了しました。", "保存完了")
             End If
+            frmT.Text = title
         Catch ex As Exception
             UICommon.MsgUtility.ShowErrMessage(Me, "予期せぬエラーが発生しました" & vbCrLf & ex.ToString(), Me.Text & " " & MethodBase.GetCurrentMethod().Name)
         Finally

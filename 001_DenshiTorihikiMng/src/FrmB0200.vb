@@ -165,12 +165,14 @@ Public Class FrmB0200
         Try
             If Not PrjCommonFunc.checkAuthorityButton(Me, Me.Name, GlobalInfo.LoginUser.USERID, Enums.ProcessCls.Excel) Then Return
 
-            ' Resets the title to the plain screen name, dropping the edition suffix added in
-            ' formInit. The suffix is not added back afterwards.
+            ' The title is the plain screen name for the export and is put back afterwards, with
+            ' the edition suffix added in formInit.
+            Dim title As String = Me.Text
             Me.Text = "電子取引履歴一覧"
             If Me.btnExcel.SaveListToExcel(Me, spdMain_Sheet1, False) Then
                 UICommon.MsgUtility.ShowInfoMessage(Me, "保存が完了しました。", "保存完了")
             End If
+            Me.Text = title
 
         Catch ex As Exception
             UICommon.MsgUtility.ShowErrMessage(Me, "予期せぬエラーが発生しました" & vbCrLf & ex.ToString(), Me.Text & " " & System.Reflection.MethodBase.GetCurrentMethod().Name)
