@@ -85,10 +85,11 @@ Public Class UiDriver
             Next
             If (Now - _started).TotalSeconds > TimeoutSeconds OrElse _error IsNot Nothing Then
                 _timedOut = _error Is Nothing
-                For Each f In forms.AsEnumerable().Reverse()
-                    f.DialogResult = DialogResult.Cancel
-                    f.Close()
-                Next
+                ' Only the innermost form each tick: Mono does not end an outer modal loop closed under an inner one.
+                If forms.Count > 0 Then
+                    forms.Last().DialogResult = DialogResult.Cancel
+                    forms.Last().Close()
+                End If
                 Return
             End If
             If _steps.Count = 0 OrElse _inFlight Then Return
