@@ -328,7 +328,7 @@ Public Class FrmM0110
             Return False
         End If
         '必須入力チェック
-        If txtUserName.Text = "" Then
+        If Trim(txtUserName.Text & "") = "" Then
             ShowErrMessage(Me, "ユーザー名は、必ず入力してください。", "入力チェック")
             txtUserName.Focus()
             Return False

@@ -300,7 +300,7 @@ Public Class FrmM0210
         End If
 
         'コード名
-        If txtKEYNAME.Text = "" Then
+        If Trim(txtKEYNAME.Text & "") = "" Then
             MsgUtility.ShowErrMessage(Me, "コード名は、必ず入力してください。", "入力チェック")
             txtKEYNAME.Focus()
             Return False

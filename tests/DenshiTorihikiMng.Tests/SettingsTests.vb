@@ -1,0 +1,346 @@
+Imports FarPoint.Win.Spread
+
+''' <summary>
+''' The settings menu FrmC0100 (FrmB0100's settings button) and its user and system-settings screens,
+''' each job run as the program joins it.
+''' </summary>
+Public Class SettingsTests
+
+#Region "helpers"
+    Private Shared Function Ctl(Of T)(f As Object, name As String) As T
+        Return TestEnv.Field(Of T)(f, name)
+    End Function
+
+    Private Shared Sub Click(f As Form, name As String)
+        Ctl(Of Button)(f, name).PerformClick()
+    End Sub
+
+    ''' <summary>Sets pairs of (control name, value): Text, or SelectedCode of a code combo.</summary>
+    Private Shared Sub Fill(f As Form, ParamArray pairs() As String)
+        For i = 0 To pairs.Length - 1 Step 2
+            Dim c As Object = Ctl(Of Object)(f, pairs(i))
+            If TypeOf c Is UICommon.GcComboBoxEx Then c.SelectedCode = pairs(i + 1) Else c.Text = pairs(i + 1)
+        Next
+    End Sub
+
+    ''' <summary>The first column of every row of a list form, comma separated.</summary>
+    Private Shared Function Keys(f As Form) As String
+        Dim sh = Ctl(Of SheetView)(f, "spdMain_Sheet1")
+        Return String.Join(",", Enumerable.Range(0, sh.RowCount).Select(Function(r) sh.Cells(r, 0).Value & ""))
+    End Function
+
+    Private Shared Function ActiveKey(f As Form) As String
+        Dim sh = Ctl(Of SheetView)(f, "spdMain_Sheet1")
+        Return sh.Cells(sh.ActiveRowIndex, 0).Value & ""
+    End Function
+
+    Private Shared Sub SelectRow(f As Form, key As String)
+        TestEnv.ClickCell(Ctl(Of FpSpread)(f, "spdMain"), Array.IndexOf(Keys(f).Split(","c), key), 0)
+    End Sub
+
+    ''' <summary>A registered start as USE whose first step presses FrmB0100's settings button.</summary>
+    Private Shared Function Menu() As UiDriver
+        TestEnv.Reset()
+        TestEnv.SetLocal("BACKUP_WARNING_PATH_CHK", "1")
+        Return New UiDriver().OnForm(Of FrmB0100)(Sub(f) Click(f, "btnSetting"))
+    End Function
+
+    ''' <summary>A start through the login screen as id (password "pw") up to the menu.</summary>
+    Private Shared Function Login(id As String) As UiDriver
+        Return New UiDriver().OnForm(Of FrmA0010)(Sub(f)
+                                                     Fill(f, "txtUserId", id, "txtUserPass", "pw")
+                                                     Click(f, "btnOk")
+                                                 End Sub).OnForm(Of FrmB0100)(Sub(f) Click(f, "btnSetting"))
+    End Function
+
+    ''' <summary>Menu, then one of its buttons.</summary>
+    Private Shared Function Open(button As String) As UiDriver
+        Return Menu().OnForm(Of FrmC0100)(Sub(f) Click(f, button))
+    End Function
+
+    ''' <summary>Closes the menu and the list, and runs the program with the steps.</summary>
+    Private Shared Sub Run(ui As UiDriver)
+        ui.OnForm(Of FrmC0100)(Sub(f) Click(f, "btnClose")).OnForm(Of FrmB0100)(Sub(f) f.Close())
+        TestEnv.StartProgram(ui)
+    End Sub
+
+    Private Shared Sub AddUser(id As String, name As String, kana As String, kbn As String, Optional del As String = "0")
+        TestEnv.Sql("DCUser.mdb", "INSERT INTO USERINFO (USERID, USERNAME, USERNAMEKANA, USERPASS, BUNRUIKBN, BIKO, DELFLG) VALUES (?,?,?,?,?,?,?)",
+                    id, name, kana, "pw", "USER_BUNRUIKBN" & kbn, "備考" & id, del)
+    End Sub
+
+    Private Shared Sub AddLocal(cd As String, flags As String)
+        TestEnv.Sql("DCUser.mdb", "INSERT INTO LOCALINFO (KEYCD, KEYNAME, BIKO, SORTNO, ADDKAFLG, UPDKAFLG, DELKAFLG) VALUES (?,?,?,?,?,?,?)",
+                    cd, "名" & cd, "備考" & cd, 7, flags(0).ToString, flags(1).ToString, flags(2).ToString)
+    End Sub
+
+    ''' <summary>One row of USERINFO or LOCALINFO as "col=value" joined with "|", or "" when missing.</summary>
+    Private Shared Function Rec(table As String, key As String, cols As String) As String
+        Dim dt = TestEnv.Sql("DCUser.mdb", "SELECT " & cols & " FROM " & table & " WHERE " & If(table = "USERINFO", "USERID", "KEYCD") & " = ?", key)
+        If dt.Rows.Count = 0 Then Return ""
+        Return String.Join("|", dt.Columns.Cast(Of DataColumn).Select(Function(c) dt.Rows(0)(c) & ""))
+    End Function
+
+    ''' <summary>The log rows written by the maintenance screens, "form:text".</summary>
+    Private Shared Function Logs() As String()
+        Return TestEnv.Sql("DCUser.mdb", "SELECT SOSAKEY, SOSANAIYO, UPDID FROM LOGINFO WHERE SOSAKEY LIKE ? ORDER BY LOGKEY", "FrmM%").
+            Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0) & ":" & r(1) & ":" & r(2))).ToArray()
+    End Function
+
+    ''' <summary>Answers the SaveFileDialog (under Mono a CommonDialog+DialogForm "Save As") with a full path.</summary>
+    Private Shared Sub SaveAs(ui As UiDriver, file As String)
+        ui.OnForm(Of Form)(Sub(d)
+                               Assert.Equal("DialogForm", d.GetType().Name)
+                               Dim all = AllControls(d)
+                               all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                               all.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                           End Sub)
+    End Sub
+
+    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Private Shared Function XlsxRows(file As String) As List(Of String)
+        Return MiniExcelLibs.MiniExcel.Query(file).Cast(Of IDictionary(Of String, Object)).
+            Select(Function(r) String.Join(",", r.Values.Select(Function(v) v & ""))).ToList()
+    End Function
+#End Region
+
+#Region "1. FrmC0100"
+    <Fact>
+    Public Sub EachMenuButtonOpensItsScreen()
+        Dim ui = Menu()
+        For Each s In {"btnUser", "btnLocalInfo", "btnBackup", "btnYusyou"}
+            Dim b = s
+            ui.OnForm(Of FrmC0100)(Sub(f) Click(f, b))
+            Select Case b
+                Case "btnUser" : ui.OnForm(Of FrmM0100)(Sub(f) Click(f, "btnCancel"))
+                Case "btnLocalInfo" : ui.OnForm(Of FrmM0200)(Sub(f) Click(f, "btnCancel"))
+                Case "btnBackup" : ui.OnForm(Of FrmC0200)(Sub(f) Click(f, "btnCancel"))
+                Case Else : ui.OnForm(Of FrmC0300)(Sub(f) Click(f, "btnClose"))
+            End Select
+        Next
+        ui.OnForm(Of FrmC0100)(Sub(f) Click(f, "btnHelp")).OnForm(Of FrmC9900)(Sub(f) f.Close())
+        Run(ui)
+    End Sub
+
+    <Fact>
+    Public Sub AdministratorButtonsRefuseOtherUsers()
+        Menu()
+        AddUser("IPPAN", "一般者", "", "001")
+        AddUser("KANRI", "管理者", "", "000")
+        TestEnv.SetLocal("LOGINKBN", "1")
+        Dim ui = Login("ippan")
+        For Each b In {"btnUser", "btnLocalInfo", "btnBackup", "btnYusyou"}
+            Dim name = b
+            ui.OnForm(Of FrmC0100)(Sub(f) Click(f, name)).Answer("この機能は管理者権限のあるユーザーのみ使用できます。")
+        Next
+        Run(ui)
+        Assert.Equal(4, ui.Messages.Count)
+        ' a user of the administrator category is let in
+        Run(Login("KANRI").OnForm(Of FrmC0100)(Sub(f) Click(f, "btnUser")).OnForm(Of FrmM0100)(Sub(f) Click(f, "btnCancel")))
+        Assert.Equal("KANRI", GlobalInfo.LoginUser.USERID)
+    End Sub
+
+    <Fact>
+    Public Sub BackupIsDisabledInSqlServerMode()
+        Dim ui = Menu()
+        Dim enabled As Boolean = True
+        ui.OnForm(Of FrmC0100)(Sub(f) enabled = Ctl(Of Button)(f, "btnBackup").Enabled)
+        Dim server = Path.Combine(TestEnv.ExeDir, "SQLServer", "TESTSRV")
+        Directory.CreateDirectory(server)
+        For Each db In {"DCData.mdb", "DCUser.mdb"}
+            File.Copy(Path.Combine(TestEnv.ExeDir, "MDB", db), Path.Combine(server, db))
+        Next
+        File.WriteAllText(Path.Combine(TestEnv.ExeDir, "SQLServerEntry.txt"), "TESTSRV" & vbCrLf)
+        TestEnv.SetConfig("DenshiTorihikiMngSQLServerFlg", "1")
+        Try
+            Run(ui)
+        Finally
+            TestEnv.SetConfig("DenshiTorihikiMngSQLServerFlg", "0")
+        End Try
+        Assert.True(GlobalInfo.SQLServerFlg)
+        Assert.False(enabled)
+    End Sub
+#End Region
+
+#Region "2. Users FrmM0100 / FrmM0110"
+    <Fact>
+    Public Sub UserSearchByIdNameAndCategoryWithAndWithoutDeleted()
+        Dim ui = Open("btnUser")
+        AddUser("A001", "山田太郎", "ヤマダタロウ", "001")
+        AddUser("A002", "佐藤花子", "サトウハナコ", "002")
+        AddUser("B001", "鈴木一郎", "スズキイチロウ", "001", "1")
+        Dim got As New List(Of String)
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   got.Add(Keys(f))
+                                   Fill(f, "txtUSERID", "A")
+                                   Click(f, "btnSearch")
+                               End Sub)
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   got.Add(Keys(f))
+                                   Click(f, "btnClear")
+                                   Fill(f, "txtUSERNAME", "ハナ")
+                                   Click(f, "btnSearch")
+                               End Sub)
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   got.Add(Keys(f))
+                                   Click(f, "btnClear")
+                                   Fill(f, "cmbBUNRUIKBN", "USER_BUNRUIKBN001")
+                                   Ctl(Of CheckBox)(f, "chkDelDisp").Checked = True
+                                   Click(f, "btnSearch")
+                               End Sub)
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   got.Add(Keys(f))
+                                   Click(f, "btnClear")
+                                   Click(f, "btnSearch")
+                               End Sub).Answer("全件、表示しますか？", DialogResult.Yes)
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   got.Add(Keys(f))
+                                   Click(f, "btnCancel")
+                               End Sub)
+        Run(ui)
+        Assert.Equal({"A001,A002,USE", "A001,A002", "A002", "A001,B001", "A001,A002,B001,USE"}, got)
+    End Sub
+
+    <Fact>
+    Public Sub UserAddSavesLogsAndReloadsTheCachedListOnClose()
+        Dim ui = Open("btnUser")
+        Dim selected As String = Nothing
+        ui.OnForm(Of FrmM0100)(Sub(f) Click(f, "btnAdd"))
+        ui.OnForm(Of FrmM0110)(Sub(f)
+                                   Fill(f, "txtUserId", "U100", "txtUserPass", "pass", "txtUserName", "田中", "txtUserNameKana", "タナカ",
+                                        "cmbBunruiKbn", "USER_BUNRUIKBN002", "txtBiko", "メモ")
+                                   Click(f, "btnEnter")
+                               End Sub)
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   selected = ActiveKey(f)
+                                   Assert.Null(GlobalInfo.USERINFOList.ItemsByKey("U100"))
+                                   Click(f, "btnCancel")
+                               End Sub)
+        Run(ui)
+        Assert.Equal("U100", selected)
+        Assert.Equal("田中|タナカ|pass|USER_BUNRUIKBN002|メモ|0|USE", Rec("USERINFO", "U100", "USERNAME, USERNAMEKANA, USERPASS, BUNRUIKBN, BIKO, DELFLG, UPDID"))
+        Assert.Equal({"FrmM0110:利用者情報追加　利用者番号：U100:USE"}, Logs())
+        Assert.Equal("田中", GlobalInfo.USERINFOList.GetName("U100"))
+    End Sub
+
+    <Fact>
+    Public Sub UserCopyStartsWithoutIdAndSavesTheCopiedValues()
+        Dim ui = Open("btnUser")
+        AddUser("A001", "山田太郎", "ヤマダタロウ", "001")
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   SelectRow(f, "A001")
+                                   Click(f, "btnCopy")
+                               End Sub)
+        ui.OnForm(Of FrmM0110)(Sub(f)
+                                   Assert.Equal("", Ctl(Of Control)(f, "txtUserId").Text)
+                                   Fill(f, "txtUserId", "A009")
+                                   Click(f, "btnEnter")
+                               End Sub)
+        ui.OnForm(Of FrmM0100)(Sub(f) Click(f, "btnCancel"))
+        Run(ui)
+        Dim cols = "USERNAME, USERNAMEKANA, USERPASS, BUNRUIKBN, BIKO, DELFLG"
+        Assert.Equal(Rec("USERINFO", "A001", cols), Rec("USERINFO", "A009", cols))
+        Assert.Equal({"FrmM0110:利用者情報追加　利用者番号：A009:USE"}, Logs())
+    End Sub
+
+    <Fact>
+    Public Sub UserEditFromTheListUpdatesTheRow()
+        Dim ui = Open("btnUser")
+        AddUser("A001", "山田太郎", "ヤマダタロウ", "001")
+        ui.OnForm(Of FrmM0100)(Sub(f) TestEnv.DoubleClickCell(Ctl(Of FpSpread)(f, "spdMain"), 0, 1))
+        ui.OnForm(Of FrmM0110)(Sub(f)
+                                   Assert.True(Ctl(Of TextBoxBase)(f, "txtUserId").ReadOnly)
+                                   Fill(f, "txtUserName", "山田次郎", "cmbBunruiKbn", "USER_BUNRUIKBN003")
+                                   Click(f, "btnEnter")
+                               End Sub)
+        ui.OnForm(Of FrmM0100)(Sub(f) Click(f, "btnCancel"))
+        Run(ui)
+        Assert.Equal("A001|山田次郎|USER_BUNRUIKBN003|pw", Rec("USERINFO", "A001", "USERID, USERNAME, BUNRUIKBN, USERPASS"))
+        Assert.Equal({"FrmM0110:利用者情報更新　利用者番号：A001:USE"}, Logs())
+    End Sub
+
+    <Fact>
+    Public Sub UserDeleteSetsTheFlagAndUseCannotBeDeleted()
+        Dim ui = Open("btnUser")
+        AddUser("A001", "山田太郎", "ヤマダタロウ", "001")
+        AddUser("A002", "佐藤花子", "サトウハナコ", "002")
+        Dim got As New List(Of String)
+        ui.OnForm(Of FrmM0100)(Sub(f) Click(f, "btnDel")).Answer("1行目を削除します。よろしいですか？", DialogResult.Yes)
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   got.Add(Keys(f) & ">" & ActiveKey(f))
+                                   SelectRow(f, "USE")
+                                   Click(f, "btnDel")
+                               End Sub).Answer("このユーザーは削除できません。")
+        ' nor through its edit form
+        ui.OnForm(Of FrmM0100)(Sub(f) Click(f, "btnUpdate"))
+        ui.OnForm(Of FrmM0110)(Sub(f)
+                                   Ctl(Of CheckBox)(f, "chkDelFlg").Checked = True
+                                   Click(f, "btnEnter")
+                               End Sub).Answer("このユーザーは削除できません。")
+        ui.OnForm(Of FrmM0110)(Sub(f) Click(f, "btnCancel")).Answer("破棄されますがよろしいですか？", DialogResult.Yes)
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   Ctl(Of CheckBox)(f, "chkDelDisp").Checked = True
+                                   Click(f, "btnSearch")
+                               End Sub).Answer("全件、表示しますか？", DialogResult.Yes)
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   SelectRow(f, "A001")
+                                   got.Add(Keys(f) & ">" & Ctl(Of Button)(f, "btnDel").Enabled)
+                                   Click(f, "btnCancel")
+                               End Sub)
+        Run(ui)
+        Assert.Equal({"A002,USE>A002", "A001,A002,USE>False"}, got)
+        Assert.Equal("1", Rec("USERINFO", "A001", "DELFLG"))
+        Assert.Equal("0", Rec("USERINFO", "USE", "DELFLG"))
+        Assert.Equal({"FrmM0100:利用者情報論理削除　利用者番号：A001:USE"}, Logs())
+        Assert.Equal("1", GlobalInfo.USERINFOList.ItemsByKey("A001").DELFLG)
+    End Sub
+
+    <Fact>
+    Public Sub UserChecksRefuseWithTheirMessages()
+        Dim ui = Open("btnUser")
+        AddUser("A001", "山田太郎", "ヤマダタロウ", "001")
+        ui.OnForm(Of FrmM0100)(Sub(f) Click(f, "btnAdd"))
+        For Each c In {({"", "", "ユーザーIDは、必ず入力してください。"}), ({"txtUserId", "A001", "パスワードは、必ず入力してください。"}),
+                       ({"txtUserPass", "pw", "ユーザー名は、必ず入力してください。"}), ({"txtUserName", "  ", "ユーザー名は、必ず入力してください。"}),
+                       ({"txtUserName", "名", "利用者の分類は、必ず選択してください。"}),
+                       ({"cmbBunruiKbn", "USER_BUNRUIKBN001", "入力したユーザーIDはすでに登録してあります。"})}
+            Dim s = c
+            ui.OnForm(Of FrmM0110)(Sub(f)
+                                       If s(1) <> "" Then Fill(f, s(0), s(1))
+                                       Click(f, "btnEnter")
+                                   End Sub).Answer(s(2))
+        Next
+        ui.OnForm(Of FrmM0110)(Sub(f) Click(f, "btnCancel")).Answer("破棄されますがよろしいですか？", DialogResult.Yes)
+        ui.OnForm(Of FrmM0100)(Sub(f) Click(f, "btnCancel"))
+        Run(ui)
+        Assert.Equal(6, ui.Messages.Where(Function(m) m.StartsWith("入力チェック") OrElse m.StartsWith("重複チェック")).Count())
+        Assert.Equal("2", TestEnv.Sql("DCUser.mdb", "SELECT COUNT(*) FROM USERINFO").Rows(0)(0) & "")
+        Assert.Empty(Logs())
+    End Sub
+
+    <Fact>
+    Public Sub UserListToExcel()
+        Dim xlsx = Path.Combine(TestEnv.SaveDir, "users.xlsx")
+        Dim ui = Open("btnUser")
+        AddUser("A001", "山田太郎", "ヤマダタロウ", "001")
+        ui.OnForm(Of FrmM0100)(Sub(f) Ctl(Of Button)(Ctl(Of Control)(f, "btnExcel"), "btnExcel").PerformClick())
+        SaveAs(ui, xlsx)
+        ' an empty list is not exported
+        ui.OnForm(Of FrmM0100)(Sub(f)
+                                   Fill(f, "txtUSERID", "Z")
+                                   Click(f, "btnSearch")
+                               End Sub).Answer("該当データがありません。")
+        ui.OnForm(Of FrmM0100)(Sub(f) Ctl(Of Button)(Ctl(Of Control)(f, "btnExcel"), "btnExcel").PerformClick()).Answer("出力データがありません。")
+        ui.OnForm(Of FrmM0100)(Sub(f) Click(f, "btnCancel"))
+        Run(ui)
+        Dim rows = XlsxRows(xlsx)
+        Assert.Equal(3, rows.Count)
+        Assert.StartsWith("ユーザーID,", rows(0))
+        Assert.Equal("A001,山田太郎,ヤマダタロウ,一般,備考A001", rows(1))
+    End Sub
+#End Region
+
+End Class
