@@ -91,9 +91,16 @@ Public Class UiDriver
             If (Now - _started).TotalSeconds > TimeoutSeconds OrElse _error IsNot Nothing Then
                 _timedOut = _error Is Nothing
                 ' One form a tick, the last first: an outer modal closed while an inner one runs never returns on Mono.
-                If forms.Count > 0 Then
-                    forms.Last().DialogResult = DialogResult.Cancel
-                    forms.Last().Close()
+                ' Posted, as a closing form may ask a question of its own (answered Yes, such as "discard the changes?").
+                Dim top As Form = forms.LastOrDefault()
+                If top IsNot Nothing AndAlso Not top.IsDisposed Then
+                    top.BeginInvoke(New Action(Sub()
+                                                   Try
+                                                       top.DialogResult = If(IsMessageBox(top), DialogResult.Yes, DialogResult.Cancel)
+                                                       top.Close()
+                                                   Catch
+                                                   End Try
+                                               End Sub))
                 End If
                 Return
             End If
