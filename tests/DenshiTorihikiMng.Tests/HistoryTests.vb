@@ -73,31 +73,6 @@ Public Class HistoryTests
         TestEnv.Field(Of UICommon.UcExcel)(f, "btnExcel").Controls.OfType(Of Button)().First().PerformClick()
     End Sub
 
-    ''' <summary>Names the file in Mono's save dialog (CommonDialog+DialogForm) and clicks Save.</summary>
-    Private Shared Sub SaveAs(ui As UiDriver, file As String)
-        ui.OnForm(Of Form)(Sub(f) SaveIn(f, file))
-    End Sub
-
-    Private Shared Sub SaveIn(f As Form, file As String)
-        Dim d As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
-        If d Is Nothing Then
-            f.BeginInvoke(New Action(Sub() SaveIn(f, file)))
-            Return
-        End If
-        Dim all = Descendants(d).ToList()
-        all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        all.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-    End Sub
-
-    Private Shared Iterator Function Descendants(c As Control) As IEnumerable(Of Control)
-        For Each x As Control In c.Controls
-            Yield x
-            For Each y In Descendants(x)
-                Yield y
-            Next
-        Next
-    End Function
-
     ''' <summary>A user of the given category and the login screen on start.</summary>
     Private Shared Sub AddUser(id As String, kbn As String)
         TestEnv.Sql("DCUser.mdb", "INSERT INTO USERINFO (USERID, USERNAME, USERNAMEKANA, USERPASS, BUNRUIKBN, BIKO, DELFLG, UPDID, UPDDT, UPDTIME) " &
@@ -167,14 +142,14 @@ Public Class HistoryTests
         IO.File.Delete(list) : IO.File.Delete(hist)
         Dim titles As New List(Of String)
         ui.OnForm(Of FrmB0100)(Sub(f) ClickExcel(f))
-        SaveAs(ui, list)
+        ui.FileDialog(list, "Save")
         ui.Answer("保存が完了しました。")
         ui.OnForm(Of FrmB0100)(Sub(f)
                                    titles.Add(f.Text)
                                    TestEnv.ClickCell(Spd(f), 0, 16)
                                End Sub)
         ui.OnForm(Of FrmB0200)(Sub(f) ClickExcel(f))
-        SaveAs(ui, hist)
+        ui.FileDialog(hist, "Save")
         ui.Answer("保存が完了しました。")
         ui.OnForm(Of FrmB0200)(Sub(f)
                                    titles.Add(f.Text)
@@ -249,7 +224,7 @@ Public Class HistoryTests
                                End Sub)
         ui.Answer("権限がありません。")
         ui.OnForm(Of FrmB0100)(Sub(f) ClickExcel(f))
-        SaveAs(ui, xlsx)
+        ui.FileDialog(xlsx, "Save")
         ui.Answer("保存が完了しました。")
         ui.OnForm(Of FrmB0100)(Sub(f) f.Close())
         TestEnv.StartProgram(ui)

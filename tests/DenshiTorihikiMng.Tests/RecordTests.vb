@@ -71,19 +71,6 @@ Public Class RecordTests
         Assert.Equal(DragDropEffects.Copy, e.Effect)
     End Sub
 
-    ''' <summary>Queues a step on Mono's file dialog (an internal form type): types file in its name box and clicks Open.</summary>
-    Private Shared Function OnFileDialog(ui As UiDriver, file As String) As UiDriver
-        Dim t As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.CommonDialog+DialogForm")
-        Dim act As [Delegate] = [Delegate].CreateDelegate(GetType(Action(Of )).MakeGenericType(t), file,
-                                                          GetType(RecordTests).GetMethod("PickIn", BindingFlags.NonPublic Or BindingFlags.Static))
-        Return CType(GetType(UiDriver).GetMethod("OnForm").MakeGenericMethod(t).Invoke(ui, {act}), UiDriver)
-    End Function
-
-    Private Shared Sub PickIn(file As String, dlg As Form)
-        dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
-    End Sub
-
     Private Shared Function LogTexts() As String()
         Return TestEnv.Sql("DCUser.mdb", "SELECT SOSAKEY, SOSANAIYO FROM LOGINFO ORDER BY LOGKEY").Rows.Cast(Of DataRow)().
             Select(Function(r) CStr(r("SOSAKEY") & ":" & r("SOSANAIYO"))).ToArray()
@@ -328,7 +315,7 @@ Public Class RecordTests
                                    f.txtTrDt.Value = D0 : f.cmbTr.Text = "C商事" : f.txtKin.Value = 12345 : f.txtBiko.Text = "備考1"
                                    f.btnReference.PerformClick()
                                End Sub)
-        OnFileDialog(ui, picked).OnForm(Of FrmB0120)(Sub(f) f.btnRegist.PerformClick()) _
+        ui.FileDialog(picked, "Open").OnForm(Of FrmB0120)(Sub(f) f.btnRegist.PerformClick()) _
           .OnForm(Of FrmB0100)(Sub(f)
                                    listed = Col(f, 4) : active = f.spdMain_Sheet1.ActiveRowIndex
                                    f.Close()

@@ -115,17 +115,9 @@ Public Class SettingsTests
     ''' <summary>Clicks the list's Excel button, answers the SaveFileDialog (under Mono a DialogForm) with file.</summary>
     Private Shared Sub Excel(Of T As Form)(ui As UiDriver, file As String)
         ui.OnForm(Of T)(Sub(f) Ctl(Of Button)(Ctl(Of Control)(f, "btnExcel"), "btnExcel").PerformClick())
-        ui.OnForm(Of Form)(Sub(d)
-                               Assert.Equal("DialogForm", d.GetType().Name)
-                               Dim all = AllControls(d)
-                               all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                               all.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                           End Sub)
+        ui.FileDialog(file, "Save")
     End Sub
 
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
 
     Private Shared Function XlsxRows(file As String) As List(Of String)
         Return MiniExcelLibs.MiniExcel.Query(file).Cast(Of IDictionary(Of String, Object)).

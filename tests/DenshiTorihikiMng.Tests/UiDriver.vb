@@ -39,6 +39,22 @@ Public Class UiDriver
         Return Me
     End Function
 
+    ''' <summary>Answers the next file dialog (under Mono a form of type CommonDialog+DialogForm): types path, clicks button.</summary>
+    Public Function FileDialog(path As String, button As String) As UiDriver
+        _steps.Enqueue(New StepItem With {
+            .Match = Function(f) f.GetType().Name = "DialogForm",
+            .Act = Sub(f)
+                       Dim all = AllControls(f).ToList()
+                       all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                       all.OfType(Of Button)().First(Function(b) b.Text = button).PerformClick()
+                   End Sub, .Label = "file dialog " & path})
+        Return Me
+    End Function
+
+    Public Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
     Public Shared Function IsMessageBox(f As Form) As Boolean
         Return f.GetType().Name = "MessageBoxForm"
     End Function

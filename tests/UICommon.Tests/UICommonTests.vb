@@ -49,20 +49,6 @@ Public Class UICommonTests
         End Using
     End Sub
 
-    ' SaveFileDialog under Mono: type name the path into the file name box and click Save
-    Private Shared Sub AnswerSaveDialog(ui As UiDriver, fileName As String)
-        ui.OnForm(Of Form)(Sub(d)
-                               Assert.Equal("DialogForm", d.GetType().Name)
-                               Dim all = AllControls(d)
-                               all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                               all.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                           End Sub)
-    End Sub
-
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
-
     <Fact>
     Public Sub SaveListToExcelWritesHeadersAndValuesOfVisibleColumns()
         Dim xlsx = Path.Combine(Dir, "一覧.xlsx")
@@ -82,7 +68,7 @@ Public Class UICommonTests
             owner.Show()
             Dim ok As Boolean
             Dim ui As New UiDriver
-            AnswerSaveDialog(ui, xlsx)
+            ui.FileDialog(xlsx, "Save")
             ui.Run(Sub() ok = uc.SaveListToExcel(owner, sh, False))
             Assert.True(ok)
         End Using
