@@ -10,7 +10,8 @@ for proj in tests/*/*.vbproj; do
   name=$(basename "$proj" .vbproj)
   dll="$(dirname "$proj")/bin/Debug/net48/$name.dll"
   out=$(mktemp)
-  xvfb-run -a mono "$runner" "$dll" -parallel none -noshadow 2>&1 | tee "$out"
+  # A fresh home: Mono's file dialogs keep their last folder there.
+  HOME=$(mktemp -d) xvfb-run -a mono "$runner" "$dll" -parallel none -noshadow 2>&1 | tee "$out"
   [ "${PIPESTATUS[0]}" -eq 0 ] || rc=1
   line=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" "$out" | tail -1)
   [ -n "$line" ] || rc=1

@@ -396,6 +396,7 @@ Public Class FrmB0100
         If _eventCancelFlg = True Then Exit Sub
 
         Try
+            _eventCancelFlg = True
             If e.ColumnHeader = True Then
                 e.Cancel = True
                 Exit Sub

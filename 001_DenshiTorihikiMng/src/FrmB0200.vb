@@ -355,8 +355,7 @@ Public Class FrmB0200
                 ' 一時ファイル格納先作成
                 Dim folder_Date As String = Now.ToString("yyyyMMddHHmmss")
                 ' The folder is named to the second. Opening the same file twice within one second
-                ' copies into the same folder, and File.Copy without overwrite then throws. The
-                ' exception is caught and shown as an error.
+                ' copies into the same folder, so the copy overwrites.
                 Dim folder_TempRireki As String = Path.Combine(PrjConsts.CopyDir, folder_Date)
                 Directory.CreateDirectory(folder_TempRireki)
 
@@ -364,7 +363,7 @@ Public Class FrmB0200
                 Dim folder_TempTorihiki As String = Path.Combine(folder_TempRireki, DenshiFilename)
 
                 '電子帳簿ファイルを取引データファイルにコピーする
-                File.Copy(folder_name, folder_TempTorihiki)
+                File.Copy(folder_name, folder_TempTorihiki, True)
 
                 '実行
                 Dim ps As System.Diagnostics.Process = System.Diagnostics.Process.Start(folder_TempTorihiki)

@@ -257,7 +257,8 @@ Public Class FrmC0200
                     ' The saved documents land in the root of the backup folder next to the two
                     ' database copies. A file there with a database's name overwrites that copy,
                     ' because every copy uses overwrite.
-                    copyFolder(denshiTorihikiDataFolder, backupFolder)
+                    ' copyFolder shows its own error; an incomplete copy ends the backup.
+                    If copyFolder(denshiTorihikiDataFolder, backupFolder) = False Then Return False
                 End If
 
                 'バックアップフォルダをzip圧縮でバックアップフォルダ直下に作成

@@ -107,6 +107,7 @@ Public Class HistoryTests
         ui.OnForm(Of FrmB0200)(Sub(f)
                                    listRows = Rows(Spd(f).ActiveSheet, 15)
                                    TestEnv.ClickCell(Spd(f), 0, 15)
+                                   TestEnv.ClickCell(Spd(f), 0, 15) ' 同じ秒にもう一度（同じ一時フォルダへ）
                                    TestEnv.DoubleClickCell(Spd(f), 1, 0)
                                End Sub)
         ui.OnForm(Of FrmB0210)(Sub(f)
@@ -122,11 +123,12 @@ Public Class HistoryTests
                       $"{d} 11:00:00|システム管理者|訂正2|売手|請求書|{d}|ABC|2000|{d} 09:00:00|システム管理者|{d} 10:00:00|システム管理者||2|{Nm(2000)}"}, listRows)
         Assert.Equal($"訂正2|1|売手|ABC|{d}|2,000|{Nm(2000)}|{d} 11:00:00|システム管理者|{d} 10:00:00", detail)
         Assert.Empty(ui.Messages)
-        ' 一覧の行1は履歴1の旧ファイル、詳細（行2）は履歴2の旧ファイルを、それぞれ Temp\日時\ への写しで開く
-        Dim files = Opened(2).OrderBy(Function(x) x).ToArray()
-        Assert.Equal(2, files.Length)
-        For i = 1 To 2
-            Assert.Matches("^v" & i & " " & Text.RegularExpressions.Regex.Escape(PrjConsts.CopyDir) & "/\d{14}/" & Nm(i * 1000) & "$", files(i - 1))
+        ' 一覧の行1（2回）は履歴1の旧ファイル、詳細（行2）は履歴2の旧ファイルを、それぞれ Temp\日時\ への写しで開く
+        Dim files = Opened(3).OrderBy(Function(x) x).ToArray()
+        Assert.Equal(3, files.Length)
+        For j = 0 To 2
+            Dim i = If(j < 2, 1, 2)
+            Assert.Matches("^v" & i & " " & Text.RegularExpressions.Regex.Escape(PrjConsts.CopyDir) & "/\d{14}/" & Nm(i * 1000) & "$", files(j))
         Next
     End Sub
 

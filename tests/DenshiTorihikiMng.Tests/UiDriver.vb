@@ -41,6 +41,8 @@ Public Class UiDriver
 
     ''' <summary>Answers the next file dialog (under Mono a form of type CommonDialog+DialogForm): types path, clicks button.</summary>
     Public Function FileDialog(path As String, button As String) As UiDriver
+        ' Mono's file dialog may open at the desktop folder, and stops with a message where that is missing.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         _steps.Enqueue(New StepItem With {
             .Match = Function(f) f.GetType().Name = "DialogForm",
             .Act = Sub(f)
