@@ -141,7 +141,7 @@ Public Class FrmA0300
             cn.Open()
 
             '会社名
-            If updateLocalInfo("COMPANYNM", companyNm, cn) = False Then Return False
+            If PrjCommonFunc.updateLocalInfo(Me, "COMPANYNM", companyNm, cn) = False Then Return False
 
             '認証キー（この端末）
             Dim keyModel As New USERKEYModel
@@ -162,36 +162,6 @@ Public Class FrmA0300
         ' 1行目：登録日（初回起動日）、2行目：会社名
         IO.File.WriteAllLines(IO.Path.Combine(My.Application.Info.DirectoryPath, "UserEntry.txt"), {Now.ToString("yyyy/MM/dd"), companyNm})
 
-        Return True
-
-    End Function
-
-    ''' <summary>
-    ''' システム設定（LOCALINFO）の値を更新する
-    ''' </summary>
-    Private Function updateLocalInfo(keyCd As String, keyName As String, cn As OleDb.OleDbConnection) As Boolean
-
-        Dim daLocal As New LOCALINFODA
-        Dim dtLocal As DataTable = daLocal.GetData(keyCd, cn)
-        If dtLocal.Rows.Count <= 0 Then
-            MsgUtility.ShowErrMessage(Me, "システム設定に「" & keyCd & "」がありません。", "マスタの確認")
-            Return False
-        End If
-
-        Dim model As New LOCALINFOModel
-        model.KEYCD = keyCd
-        model.KEYNAME = keyName
-        model.BIKO = dtLocal.Rows(0)("BIKO") & ""
-        model.SORTNO = Val(dtLocal.Rows(0)("SORTNO") & "")
-        model.ADDKAFLG = dtLocal.Rows(0)("ADDKAFLG") & ""
-        model.UPDKAFLG = dtLocal.Rows(0)("UPDKAFLG") & ""
-        model.DELKAFLG = dtLocal.Rows(0)("DELKAFLG") & ""
-        model.UPDID = GlobalInfo.USERINFOList.ItemsByKey("USE").UPDID
-
-        If daLocal.UpdateA0300(model, cn) <= 0 Then
-            MsgUtility.ShowErrMessage(Me, "更新に失敗しました。", "更新エラー")
-            Return False
-        End If
         Return True
 
     End Function

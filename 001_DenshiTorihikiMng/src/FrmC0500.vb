@@ -145,46 +145,16 @@ Public Class FrmC0500
             cn.Open()
 
             If pathChanged Then
-                If updateLocalInfo("BACKUP_PATH", backupPath, cn) = False Then Return False
+                If PrjCommonFunc.updateLocalInfo(Me, "BACKUP_PATH", backupPath, cn) = False Then Return False
             End If
             If chkNoWarning.Checked Then
-                If updateLocalInfo("BACKUP_WARNING_PATH_CHK", "1", cn) = False Then Return False
+                If PrjCommonFunc.updateLocalInfo(Me, "BACKUP_WARNING_PATH_CHK", "1", cn) = False Then Return False
             End If
 
             GlobalInfo.LOCALINFOList.Initialize(cn)
             cn.Close()
         End Using
 
-        Return True
-
-    End Function
-
-    ''' <summary>
-    ''' システム設定（LOCALINFO）の値を更新する
-    ''' </summary>
-    Private Function updateLocalInfo(keyCd As String, keyName As String, cn As OleDb.OleDbConnection) As Boolean
-
-        Dim daLocal As New LOCALINFODA
-        Dim dtLocal As DataTable = daLocal.GetData(keyCd, cn)
-        If dtLocal.Rows.Count <= 0 Then
-            MsgUtility.ShowErrMessage(Me, "システム設定に「" & keyCd & "」がありません。", "マスタの確認")
-            Return False
-        End If
-
-        Dim model As New LOCALINFOModel
-        model.KEYCD = keyCd
-        model.KEYNAME = keyName
-        model.BIKO = dtLocal.Rows(0)("BIKO") & ""
-        model.SORTNO = Val(dtLocal.Rows(0)("SORTNO") & "")
-        model.ADDKAFLG = dtLocal.Rows(0)("ADDKAFLG") & ""
-        model.UPDKAFLG = dtLocal.Rows(0)("UPDKAFLG") & ""
-        model.DELKAFLG = dtLocal.Rows(0)("DELKAFLG") & ""
-        model.UPDID = GlobalInfo.USERINFOList.ItemsByKey("USE").UPDID
-
-        If daLocal.UpdateA0300(model, cn) <= 0 Then
-            MsgUtility.ShowErrMessage(Me, "更新に失敗しました。", "更新エラー")
-            Return False
-        End If
         Return True
 
     End Function

@@ -573,4 +573,34 @@ Module PrjCommonFunc
     End Sub
 
 
+    ''' <summary>
+    ''' システム設定（LOCALINFO）の値を更新する（他の項目は現在の行のまま）
+    ''' </summary>
+    Public Function updateLocalInfo(owner As Form, keyCd As String, keyName As String, cn As OleDb.OleDbConnection) As Boolean
+
+        Dim daLocal As New LOCALINFODA
+        Dim dtLocal As DataTable = daLocal.GetData(keyCd, cn)
+        If dtLocal.Rows.Count <= 0 Then
+            UICom.MsgUtility.ShowErrMessage(owner, "システム設定に「" & keyCd & "」がありません。", "マスタの確認")
+            Return False
+        End If
+
+        Dim model As New LOCALINFOModel
+        model.KEYCD = keyCd
+        model.KEYNAME = keyName
+        model.BIKO = dtLocal.Rows(0)("BIKO") & ""
+        model.SORTNO = Val(dtLocal.Rows(0)("SORTNO") & "")
+        model.ADDKAFLG = dtLocal.Rows(0)("ADDKAFLG") & ""
+        model.UPDKAFLG = dtLocal.Rows(0)("UPDKAFLG") & ""
+        model.DELKAFLG = dtLocal.Rows(0)("DELKAFLG") & ""
+        model.UPDID = GlobalInfo.USERINFOList.ItemsByKey("USE").UPDID
+
+        If daLocal.UpdateA0300(model, cn) <= 0 Then
+            UICom.MsgUtility.ShowErrMessage(owner, "更新に失敗しました。", "更新エラー")
+            Return False
+        End If
+        Return True
+
+    End Function
+
 End Module
