@@ -112,8 +112,9 @@ Namespace FarPoint.Win.Spread
                     Dim col = sh.Columns(c), gc = _grid.Columns(c)
                     Dim tc = TryCast(col.CellType, TextCellType)
                     gc.HeaderText = sh.HeaderText(c)
-                    gc.Width = Math.Max(2, CInt(col.Width))
+                    ' 非表示列は最小幅にする（Mono は非表示列の幅も横スクロール位置に数え、後ろの列まで届かなくなる）
                     gc.Visible = col.Visible AndAlso col.Width > 0
+                    gc.Width = If(gc.Visible, Math.Max(2, CInt(col.Width)), gc.MinimumWidth)
                     gc.Frozen = c < sh.FrozenColumnCount
                     gc.DefaultCellStyle.WrapMode = If(tc IsNot Nothing AndAlso (tc.WordWrap OrElse tc.Multiline), DataGridViewTriState.True, DataGridViewTriState.NotSet)
                 Next
@@ -194,7 +195,7 @@ Namespace FarPoint.Win.Spread
             End Select
         End Sub
 
-        ' ボタン型・チェックボックス型のセルを描く
+        ' セルを描く：ボタン型・チェックボックス型はその形で、ほかは文字で
         Private Sub Grid_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles _grid.CellPainting
             Dim sh = ActiveSheet
             If sh Is Nothing OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse e.RowIndex >= sh.RowCount OrElse e.ColumnIndex >= sh.ColumnCount Then Return
@@ -210,6 +211,20 @@ Namespace FarPoint.Win.Spread
                 Dim b = e.CellBounds
                 Dim rc As New Rectangle(b.X + (b.Width - 13) \ 2, b.Y + (b.Height - 13) \ 2, 13, 13)
                 ControlPaint.DrawCheckBox(e.Graphics, rc, If(IsChecked(sh.RowList(e.RowIndex).Peek(e.ColumnIndex)?.Value), ButtonState.Checked, ButtonState.Normal))
+                e.Handled = True
+            Else
+                ' 文字も描く（Mono は行の高さに収まりきらない行を描かない）。折り返すのは WrapMode の列だけ
+                e.Paint(e.ClipBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
+                Dim flags = TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix Or
+                    If(e.CellStyle.WrapMode = DataGridViewTriState.True, TextFormatFlags.WordBreak, TextFormatFlags.SingleLine Or TextFormatFlags.EndEllipsis)
+                Select Case e.CellStyle.Alignment
+                    Case DataGridViewContentAlignment.MiddleCenter
+                        flags = flags Or TextFormatFlags.HorizontalCenter
+                    Case DataGridViewContentAlignment.MiddleRight
+                        flags = flags Or TextFormatFlags.Right
+                End Select
+                Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
+                TextRenderer.DrawText(e.Graphics, e.FormattedValue & "", e.CellStyle.Font, Rectangle.Inflate(e.CellBounds, -2, -1), If(selected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor), flags)
                 e.Handled = True
             End If
         End Sub
@@ -273,9 +288,27 @@ Namespace FarPoint.Win.Spread
         Private Class Grid
             Inherits DataGridView
             Private ReadOnly _owner As FpSpread
+            ' Mono の DataGridView が表示を始める列（横スクロール位置を含む列）
+            Private Shared ReadOnly FirstColumn As Reflection.FieldInfo = GetType(DataGridView).GetField("first_col_index", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 
             Public Sub New(owner As FpSpread)
                 _owner = owner
+                AddHandler HorizontalScrollBar.Scroll, AddressOf HorizontalScrolled
+            End Sub
+
+            ' Mono はスクロール位置を含む列から表示するため、幅の広い列があると最後の列まで届かない：
+            ' 位置以降に始まる最初の表示列（無ければ最後の表示列）から表示し直す
+            Private Sub HorizontalScrolled(sender As Object, e As ScrollEventArgs)
+                If FirstColumn Is Nothing Then Return
+                Dim left = 0, first = -1
+                For Each col In Columns.Cast(Of DataGridViewColumn)().Where(Function(x) x.Visible)
+                    first = col.Index
+                    If left >= e.NewValue Then Exit For
+                    left += col.Width
+                Next
+                If first < 0 Then Return
+                FirstColumn.SetValue(Me, first)
+                Invalidate()
             End Sub
 
             Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
