@@ -229,6 +229,7 @@ Public Class FrmC9900
             lnkCompanyDenshiTorihikiMng.Text = _comDenshiTorihikiMngUrl
             lnkCompanyQ.Text = _comQUrl
             lblMensekiInfo.Text = _comMensekiInfo
+            TrvHelp.SelectedNode = TrvHelp.Nodes(0)
 
             Me.Activate()
 

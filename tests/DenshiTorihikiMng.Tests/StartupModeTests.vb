@@ -179,12 +179,8 @@ Public Class StartupModeTests
     Public Sub ASecondCopyShowsItsMessageAndEnds()
         TestEnv.Reset()
         SetLocal("BACKUP_WARNING_PATH_CHK", "1")
-        ' Mono lists other Mono processes under the runtime's file name, so both copies run on a copy of
-        ' the runtime named as the program, as Windows names the program's process.
-        Dim rt As String = Path.Combine(Path.GetTempPath(), "DenshiTorihikiMng.rt", "DenshiTorihikiMng")
-        Directory.CreateDirectory(Path.GetDirectoryName(rt))
-        File.Copy(Sh("readlink -f ""$(command -v mono)""").Trim(), rt, True)
-        Sh("chmod +x '" & rt & "'")
+        ' Both copies start as the README starts the program: through the runtime that the build names after it.
+        Dim rt As String = Path.Combine(ExeDir, "DenshiTorihikiMng")
         Using first = StartExe(rt)
             Try
                 WaitWindow("電子取引一覧")
