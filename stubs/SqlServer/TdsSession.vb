@@ -42,8 +42,9 @@ Friend Class TdsSession
                 End Select
                 Send()
             Loop
-        Catch ex As IO.IOException
-            ' 切断
+        Catch ex As Exception
+            ' 切断、または読めない要求: この接続だけを閉じる (スレッドの例外はプロセスを止める)
+            If Not TypeOf ex Is IO.IOException Then Console.WriteLine("error: " & ex.Message)
         Finally
             If _db IsNot Nothing Then _db.Dispose()
             _client.Close()
