@@ -58,9 +58,10 @@ Friend Class SqlRunner
 
     ' バッチ (または手続きの本体) を文ごとに実行し、各文の結果を emit (結果, 後に文が続くか) に渡す。戻り値は RETURN の値
     Public Function RunBatch(sql As String, args As Dictionary(Of String, Object), emit As Action(Of SqlResult, Boolean)) As Integer
-        If ProcDef.IsMatch(sql) Then
+        Dim proc As Match = ProcDef.Match(sql)
+        If proc.Success Then
             ' CREATE PROCEDURE はバッチにひとつだけ
-            Dim name As String = ProcDef.Match(sql).Groups(1).Value
+            Dim name As String = proc.Groups(1).Value
             Exec("CREATE TABLE IF NOT EXISTS sysprocedures (name TEXT PRIMARY KEY COLLATE NOCASE, definition TEXT)")
             If Exec("SELECT COUNT(*) FROM sysprocedures WHERE name = @p0", name) > 0 Then
                 Throw New SqlError(2714, "There is already an object named '" & name & "' in the database.")
