@@ -1,5 +1,5 @@
 ' 代替 (stand-in): SQL Server の SQL 実行。1 接続に 1 つの SQLite 接続 (<folder>/<Initial Catalog>.mdb)。
-' T-SQL のうち SQLite が受け付けないもの: N'..' は N を外す。SET 文は何もしない。LIKE の [..] は TsqlLike。
+' T-SQL のうち SQLite が受け付けないもの: N'..' は N を外す。型の (MAX) は外す (列は宣言型のまま)。SET 文は何もしない。LIKE の [..] は TsqlLike。
 ' CREATE PROCEDURE 名 @引数 型, ... AS 文; ...; RETURN n はデータベースの表 sysprocedures に保存し、
 ' RPC で呼ばれたら引数を @名前 のパラメータとして文を実行し、RETURN の値を返す (無ければ 0)。
 ' 列の型は宣言型から (整数・実数・文字列・バイナリ・日時)、式の列は値から決める。
@@ -70,8 +70,8 @@ Friend Class SqlRunner
             emit(New SqlResult, False)
             Return 0
         End If
-        ' N'..' の N を外し (リテラルの中は除く)、; で文に分ける
-        sql = Regex.Replace(sql, "'(?:[^']|'')*'?|(?<![\w@#$])[Nn](?=')", Function(m) If(m.Value.StartsWith("'"), m.Value, ""))
+        ' N'..' の N と型の後の (MAX) を外し (リテラルの中は除く)、; で文に分ける
+        sql = Regex.Replace(sql, "'(?:[^']|'')*'?|(?<![\w@#$])N(?=')|(?<=CHAR|BINARY)\s*\(\s*MAX\s*\)", Function(m) If(m.Value.StartsWith("'"), m.Value, ""), RegexOptions.IgnoreCase)
         Dim statements As List(Of String) = (From m As Match In Regex.Matches(sql, "(?:'(?:[^']|'')*'?|[^;'])+")
                                              Where m.Value.Trim() <> "" Select m.Value.Trim()).ToList()
         For i As Integer = 0 To statements.Count - 1

@@ -36,9 +36,9 @@ Public Class SqlAccessTests
 
     <Fact>
     Public Sub VarBinaryComesBackAsWritten()
-        Common.SqlAccess.ExecuteNonQuery("CREATE TABLE VB (ID INT, FILEDATA VARBINARY(8000))")
+        Common.SqlAccess.ExecuteNonQuery("CREATE TABLE VB (ID INT, FILEDATA VARBINARY(MAX))")
         Dim small As Byte() = {0, 1, 255}
-        Dim large As Byte() = Enumerable.Range(0, 9000).Select(Function(i) CByte(i Mod 251)).ToArray()   ' 8000 バイトを超えると varbinary(max)
+        Dim large As Byte() = Enumerable.Range(0, 9000).Select(Function(i) CByte(i Mod 251)).ToArray()   ' 8000 バイトを超えるので列は VARBINARY(MAX)
         Assert.Equal(1, Common.SqlAccess.ExecuteNonQueryForVarBinaly("INSERT INTO VB VALUES (1, @FILEDATA)", small))
         Assert.Equal(1, Common.SqlAccess.ExecuteNonQueryForVarBinaly("INSERT INTO VB VALUES (2, @FILEDATA)", large))
         Assert.Equal(small, CType(Common.SqlAccess.ExecuteScalar("SELECT FILEDATA FROM VB WHERE ID = 1"), Byte()))
