@@ -125,7 +125,8 @@ Public Class UiDriver
             If _steps.Count = 0 OrElse _inFlight Then Return
             Dim st As StepItem = _steps.Peek()
             Dim target As Form = forms.LastOrDefault(Function(f) st.Match(f))
-            If target Is Nothing Then Return
+            ' A form waits for the forms over it to close (a dialog still closing), message boxes aside.
+            If target Is Nothing OrElse Not IsMessageBox(target) AndAlso target IsNot forms.Last(Function(f) Not IsMessageBox(f)) Then Return
             _steps.Dequeue()
             _inFlight = True
             ' Posted, not called: a step that opens another modal form must not hold up the timer.
