@@ -259,16 +259,17 @@ Public Class SqlAccess
 
         Try
 
-            Dim p As New Ping()
-            Dim reply As PingReply = p.Send(ds)
+            Using p As New Ping()
+                Dim reply As PingReply = p.Send(ds)
 
-            If reply.Status = IPStatus.Success Then
-                ' 通信できる
-                canConnectionDataSources.Add(ds)
-            Else
-                ' 通信できない場合はすぐさまFalseを返す
-                Return False
-            End If
+                If reply.Status = IPStatus.Success Then
+                    ' 通信できる
+                    canConnectionDataSources.Add(ds)
+                Else
+                    ' 通信できない場合はすぐさまFalseを返す
+                    Return False
+                End If
+            End Using
 
             Return True
         Catch ex As Exception
