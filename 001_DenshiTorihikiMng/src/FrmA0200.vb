@@ -118,7 +118,8 @@ Public Class FrmA0200
                 Exit Sub
             End If
 
-            WriteFileServerEntry()
+            ' A failed write has shown its error; the form stays open for another try.
+            If WriteFileServerEntry() = False Then Exit Sub
 
             ' OKを設定
             Me.DialogResult = Windows.Forms.DialogResult.OK

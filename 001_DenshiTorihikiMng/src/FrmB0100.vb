@@ -673,10 +673,10 @@ Public Class FrmB0100
     Private Sub setFormValue(selectSeq As Decimal)
 
         Dim spdSearchRow As Integer = 0
+        Dim Cnn As New OleDbConnection
         Try
             Using pd As ProgressDialog = PrjCommonFunc.ShowProgressDialog(Me, "表示中です。" & vbCrLf & "しばらくお待ちください…", "")
                 Dim B0100Model As D01DENSHIDA = New D01DENSHIDA
-                Dim Cnn As New OleDbConnection
 
                 'データベース接続設定（参照設定）
                 setDataSource_DataMdb()
@@ -691,7 +691,7 @@ Public Class FrmB0100
                 '０件なら終了
                 If dt.Rows.Count <= 0 Then
                     ' With no rows, the grid is emptied and the method returns. The Finally still
-                    ' resumes layout.
+                    ' resumes layout and closes the connection.
                     spdMain_Sheet1.RowCount = 0
                     Exit Sub
                 End If
@@ -834,11 +834,12 @@ Public Class FrmB0100
             End Using
         Catch ex As Exception
             ' The error is rethrown so the calling handler shows it. The Finally resumes layout
-            ' whether or not the load succeeded.
+            ' and closes the connection whether or not the load succeeded.
             Throw
         Finally
             'スプレッドの表示を再開する
             spdMain.ResumeLayout(True)
+            Cnn.Dispose()
         End Try
     End Sub
 
@@ -978,17 +979,17 @@ Public Class FrmB0100
             If Trim(keyValue & "") = "" Then
                 first = True
                 If fi.Exists = True Then
-                    Dim r1 As New System.IO.StreamReader(filePath)
-                    ' Only the first 10 characters are read, which is the length of a yyyy/MM/dd
-                    ' value. Anything that does not parse as a date falls back to today.
-                    keyValue = r1.ReadToEnd.Substring(0, 10)
-                    If Utility.IsDate(keyValue) = False Then
-                        ' A Date assigned to a String is formatted with the current culture, and
-                        ' CDate below parses it back. With no earlier date at all, tInt becomes
-                        ' today plus the warning days, so the first check never shows the message.
-                        keyValue = nowD
-                    End If
-                    r1.Close()
+                    Using r1 As New System.IO.StreamReader(filePath)
+                        ' Only the first 10 characters are read, which is the length of a yyyy/MM/dd
+                        ' value. Anything that does not parse as a date falls back to today.
+                        keyValue = r1.ReadToEnd.Substring(0, 10)
+                        If Utility.IsDate(keyValue) = False Then
+                            ' A Date assigned to a String is formatted with the current culture, and
+                            ' CDate below parses it back. With no earlier date at all, tInt becomes
+                            ' today plus the warning days, so the first check never shows the message.
+                            keyValue = nowD
+                        End If
+                    End Using
                 Else
                     keyValue = nowD
                 End If

@@ -305,7 +305,11 @@ Public Class FrmB0110
         SeqConn = MdbAccess.CreateConnection(MdbAccess.ConnectionString_DataMdb)
         SeqConn.Open()
 
-        dt = obj.GetTrData(SeqConn)
+        Try
+            dt = obj.GetTrData(SeqConn)
+        Finally
+            SeqConn.Close()
+        End Try
 
         For Each row As DataRow In dt.Rows
             cmbTr.Add(Trim(row("D01TR") & ""), Trim(row("D01TR") & ""))

@@ -893,11 +893,16 @@ Public Class FrmB0120
                     MdbAccess.setDataSource_DataMdb()
                     cn = MdbAccess.CreateConnection(MdbAccess.ConnectionString_DataMdb)
                     cn.Open()
-                    dt = da.GetData(EditSeq, cn)
+                    Try
+                        dt = da.GetData(EditSeq, cn)
+                    Finally
+                        cn.Close()
+                    End Try
 
                     If dialog.Canceled = True Then
                         Me.DialogResult = Windows.Forms.DialogResult.Cancel
                         Me.Dispose()
+                        Exit Sub
                     End If
 
                     If dt.Rows.Count <= 0 Then
@@ -1049,7 +1054,11 @@ Public Class FrmB0120
         cn = MdbAccess.CreateConnection(MdbAccess.ConnectionString_DataMdb)
         cn.Open()
 
-        dt = da.GetTrData(cn)
+        Try
+            dt = da.GetTrData(cn)
+        Finally
+            cn.Close()
+        End Try
 
         For Each dr As DataRow In dt.Rows
             ' The partner text serves as both value and display text.
@@ -1551,14 +1560,14 @@ Public Class FrmB0120
         End If
 
         ' 追加日付
-        Dim strs() As String = Trim(txtAddDt.Text & "").Split(CChar(" "))
+        Dim strs() As String = Trim(txtAddDt.Text & "").Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
         If strs.Length > 0 Then
             data.D02RADDDT = CDate(strs(0)).ToString("yyyyMMdd")
             data.D02RADDTM = CDate(strs(strs.Length - 1)).ToString("HHmmss")
         End If
         data.D02RADDUSERID = Trim(txtAddUserId.Text & "")
         ' 更新日付
-        Dim updts() As String = Trim(txtUpdateDt.Text & "").Split(CChar(" "))
+        Dim updts() As String = Trim(txtUpdateDt.Text & "").Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
         If updts.Length > 0 Then
             data.D02RUPDDT = CDate(updts(0)).ToString("yyyyMMdd")
             data.D02RUPDTM = CDate(updts(updts.Length - 1)).ToString("HHmmss")
@@ -1657,9 +1666,10 @@ Public Class FrmB0120
             Next
         End If
 
-        ' Checked only when a file was picked in this session. Editing without picking keeps the
-        ' stored file name and moves the archived file instead.
-        If Trim(txtRefFilePath.Text & "") <> "" Then
+        ' Checked when a file was picked in this session, and always on add, where a typed name
+        ' has no file behind it. Editing without picking keeps the stored file name and moves
+        ' the archived file instead.
+        If Trim(txtRefFilePath.Text & "") <> "" OrElse _editType = Enums.EditMode.addData Then
             If Not File.Exists(Trim(txtRefFilePath.Text & "")) Then
                 MsgUtility.ShowWarningMessage(Me, "選択した登録ファイルが存在しません。", "存在チェック")
                 txtFile.Focus()

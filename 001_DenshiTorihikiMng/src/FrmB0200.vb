@@ -416,6 +416,7 @@ Public Class FrmB0200
     ''' </summary>
     Private Sub setFormValue()
 
+        Dim conn As New OleDb.OleDbConnection()
         Try
 
             Using dialog As UICommon.ProgressDialog = PrjCommonFunc.ShowProgressDialog(Me, "表示中です。" & vbCrLf & "しばらくお待ちください…", "")
@@ -425,7 +426,6 @@ Public Class FrmB0200
 
                 ' データ取得＆表示
                 Dim gyomuKikan As New D02RIREKIDA
-                Dim conn As New OleDb.OleDbConnection()
                 MdbAccess.setDataSource_DataMdb()
                 conn = MdbAccess.CreateConnection(MdbAccess.ConnectionString_DataMdb)
                 conn.Open()
@@ -556,8 +556,10 @@ Public Class FrmB0200
             ' Rethrown to FrmB0200_Shown, which shows the error message.
             Throw
         Finally
-            ' In Finally so the grid is not left with layout suspended if filling fails partway.
+            ' In Finally so the grid is not left with layout suspended and the connection open if
+            ' filling fails partway.
             spdMain.ResumeLayout(True)
+            conn.Dispose()
         End Try
     End Sub
 

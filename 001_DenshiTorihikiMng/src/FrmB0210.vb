@@ -54,6 +54,8 @@ Public Class FrmB0210
 
             formInit()                  ''フォーム初期処理
             setFormValue()              ''フォームを編集時の初期表示設定
+            ' A cancelled or empty load has already disposed the form.
+            If Me.IsDisposed Then Exit Sub
 
             btnClose.Focus()            ''明示的にフォーカスを設定
 
@@ -187,6 +189,7 @@ Public Class FrmB0210
 
             ' Starts the copy with the application associated with its extension.
             Dim pro As System.Diagnostics.Process = System.Diagnostics.Process.Start(strCopyPath)
+            If pro IsNot Nothing Then pro.Dispose()
 
         Catch ex As Exception
             MsgUtility.ShowErrMessage(Me, "予期せぬエラーが発生しました" + ControlChars.NewLine + ex.ToString, Me.Text + " " + System.Reflection.MethodBase.GetCurrentMethod.Name)
@@ -244,11 +247,16 @@ Public Class FrmB0210
                 cn = MDBAccess.CreateConnection(MDBAccess.ConnectionString_DataMdb)
                 cn.Open()
 
-                dt = dtClass.GetData(EditSeq, cn)
+                Try
+                    dt = dtClass.GetData(EditSeq, cn)
+                Finally
+                    cn.Close()
+                End Try
 
                 If dialog.Canceled Then
                     Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
                     Me.Dispose()
+                    Exit Sub
                 End If
 
                 ' When there is no row, the user is told and the form is ended with Cancel.

@@ -155,10 +155,10 @@ Public Class FrmC0400
             ' it is removed in its own step.
             Dim rirekiPath As String = IO.Path.Combine(GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH"), "rireki")
             Dim passName As String = String.Empty
+            Dim acceptDbCn As New OleDb.OleDbConnection
             Try
                 Dim d01 As New D01DENSHIDA
                 Dim dt01 As DataTable
-                Dim acceptDbCn As New OleDb.OleDbConnection
 
                 'データベースへ接続
                 MdbAccess.setDataSource_DataMdb()
@@ -198,7 +198,9 @@ Public Class FrmC0400
                 ' passName holds the last folder attempted, which is the one that failed.
                 MsgUtility.ShowWarningMessage(Me, "フォルダ削除に失敗しました。" & vbCrLf & "フォルダもしくはフォルダ内のファイルが開かれている可能性があります。" & vbCrLf & "開いていないことを確認後、再度実行してください。" & vbCrLf & vbCrLf & "対象フォルダ： " & passName, "削除エラー")
                 ' Each step stops the whole reset at its first failure. Items already deleted stay
-                ' deleted, and a rerun skips them through the Exists checks.
+                ' deleted, and a rerun skips them through the Exists checks. The connection is
+                ' closed so that the rerun can delete the data database.
+                acceptDbCn.Dispose()
                 Return False
             End Try
 

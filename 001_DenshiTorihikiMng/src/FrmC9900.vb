@@ -257,6 +257,8 @@ Public Class FrmC9900
 
             UICommon.MsgUtility.ShowErrMessage(Me, "予期せぬエラーが発生しました" + vbCrLf + ex.ToString, Me.Text + " " + System.Reflection.MethodInfo.GetCurrentMethod.Name)
 
+        Finally
+            process.Dispose()
         End Try
 
     End Sub

@@ -120,8 +120,8 @@ Public Class FrmMain
                 ' closes this form instead of ending the process.
                 If chkuserentry = False Then
                     Using play As New FrmA0300
-                        Dim rtn As DialogResult = play.ShowDialog(Me)
                         play.gameMode = 1
+                        Dim rtn As DialogResult = play.ShowDialog(Me)
                         If rtn = DialogResult.Cancel Then
                             Me.Close()
                             Exit Sub
@@ -332,10 +332,10 @@ Public Class FrmMain
             End Using
 
             'サーバー名、アドレス、IPアドレスをグローバル変数へ格納
-            GlobalInfo.SQLServerADR = sqlserveraddr.Trim
+            GlobalInfo.SQLServerADR = Trim(sqlserveraddr)
 
-            ' An empty first line makes formInit fail, which leads to the server dialog retry in
-            ' FrmMain_Load.
+            ' An empty first line or an empty file makes formInit fail, which leads to the server
+            ' dialog retry in FrmMain_Load.
             If sqlserveraddr = String.Empty Then
                 Return False
             End If

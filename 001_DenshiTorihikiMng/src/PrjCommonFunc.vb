@@ -541,6 +541,8 @@ Module PrjCommonFunc
             File.Delete(wkFilePath)
 
         Catch ex As Exception
+            ' A failed compaction puts the moved file back at its own path.
+            If Not File.Exists(mdbFilePath) AndAlso File.Exists(wkFilePath) Then File.Move(wkFilePath, mdbFilePath)
             Throw
         End Try
     End Sub

@@ -102,7 +102,7 @@ Public Class HistoryTests
         Dim ui = Start()
         MakeEditedTwice()
         Dim listRows() As String = Nothing
-        Dim detail As String = ""
+        Dim detail As String = "", held As Integer = -1
         ui.OnForm(Of FrmB0100)(Sub(f) TestEnv.ClickCell(Spd(f), 0, 16))
         ui.OnForm(Of FrmB0200)(Sub(f)
                                    listRows = Rows(Spd(f).ActiveSheet, 15)
@@ -111,6 +111,7 @@ Public Class HistoryTests
                                    TestEnv.DoubleClickCell(Spd(f), 1, 0)
                                End Sub)
         ui.OnForm(Of FrmB0210)(Sub(f)
+                                   held = TestEnv.OpenHandles("DCData.mdb")
                                    detail = String.Join("|", {"txtRiyu", "txtSeq", "txtKbn", "txtTr", "txtTrDt", "txtKin", "txtDFile", "txtUpdateDt", "txtUpdateUser", "txtRUpdateDt"}.Select(Function(n) Ctl(Of Control)(f, n).Text))
                                    Ctl(Of Button)(f, "btnOpen").PerformClick()
                                    Ctl(Of Button)(f, "btnClose").PerformClick()
@@ -122,6 +123,7 @@ Public Class HistoryTests
         Assert.Equal({$"{d} 10:00:00|システム管理者|訂正1|売手|請求書|{d}|ABC|1000|{d} 09:00:00|システム管理者|{d} 09:00:00|システム管理者||1|{Nm(1000)}",
                       $"{d} 11:00:00|システム管理者|訂正2|売手|請求書|{d}|ABC|2000|{d} 09:00:00|システム管理者|{d} 10:00:00|システム管理者||2|{Nm(2000)}"}, listRows)
         Assert.Equal($"訂正2|1|売手|ABC|{d}|2,000|{Nm(2000)}|{d} 11:00:00|システム管理者|{d} 10:00:00", detail)
+        Assert.Equal(0, held)
         Assert.Empty(ui.Messages)
         ' 一覧の行1（2回）は履歴1の旧ファイル、詳細（行2）は履歴2の旧ファイルを、それぞれ Temp\日時\ への写しで開く
         Dim files = Opened(3).OrderBy(Function(x) x).ToArray()

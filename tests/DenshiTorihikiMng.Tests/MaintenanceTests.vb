@@ -137,6 +137,36 @@ Public Class MaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub DeleteAllStoppedByAFolderItCannotDeleteLetsGoOfTheDatabase()
+        TestEnv.Reset()
+        AddDenshi(1, "売手", 20240115)
+        SaveFile("売手\202401\取引先\1\請求書.pdf")
+        ' A file that cannot be removed (as one open in another program on Windows) stops the folder's delete.
+        Dim locked As String = Path.Combine(TestEnv.SaveDir, "売手", "202401", "取引先", "1", "請求書.pdf")
+        Diagnostics.Process.Start("chattr", "+i """ & locked & """").WaitForExit()
+        Dim held As Integer = -1
+        Try
+            Dim ui = Menu(Sub(u)
+                              u.OnForm(Of FrmC0100)(Sub(f) f.btnLocalInfo.PerformClick())
+                              u.OnForm(Of FrmM0200)(Sub(f) f.btnSystemReset.PerformClick())
+                              u.OnForm(Of FrmC0400)(Sub(f) f.btnEnter.PerformClick())
+                              u.Answer("削除確認")
+                              u.Answer("削除エラー")
+                              u.OnForm(Of FrmC0400)(Sub(f)
+                                                        held = TestEnv.OpenHandles("DCData.mdb")
+                                                        f.btnCancel.PerformClick()
+                                                    End Sub)
+                              u.OnForm(Of FrmM0200)(Sub(f) f.btnCancel.PerformClick())
+                          End Sub)
+            Assert.Contains(ui.Messages, Function(m) m.Contains(Path.Combine(TestEnv.SaveDir, "売手")))
+        Finally
+            Diagnostics.Process.Start("chattr", "-i """ & locked & """").WaitForExit()
+        End Try
+        Assert.Equal(0, held)
+        Assert.True(File.Exists(Path.Combine(TestEnv.ExeDir, "MDB", "DCData.mdb")))
+    End Sub
+
+    <Fact>
     Public Sub HelpShowsEachTopicTheVersionHistoryTheManualAndTheLinks()
         TestEnv.Reset()
         Dim panels As New List(Of String)

@@ -209,6 +209,27 @@ Public Class RecordTests
         Assert.DoesNotContain(ui.Messages, Function(m) m.Contains("予期せぬエラー"))
     End Sub
 
+    <Fact>
+    Public Sub AnEmptyListAndTheFilterLetGoOfTheDatabase()
+        TestEnv.Reset()
+        Dim held As New List(Of Integer)
+        Dim ui As New UiDriver()
+        ' Each screen is measured once its Shown handler has loaded it.
+        ui.OnForm(Of FrmB0100)(Sub(f)
+                                   WaitFor(Function() f.lblKenSuu.Text <> "")
+                                   held.Add(TestEnv.OpenHandles("DCData.mdb"))
+                                   f.btnDisp.PerformClick()
+                               End Sub) _
+          .OnForm(Of FrmB0110)(Sub(f)
+                                   WaitFor(Function() f.cmbJyun1.Items.Count > 0)
+                                   held.Add(TestEnv.OpenHandles("DCData.mdb"))
+                                   f.btnClose.PerformClick()
+                               End Sub) _
+          .OnForm(Of FrmB0100)(Sub(f) f.Close())
+        Start(ui)
+        Assert.Equal({0, 0}, held)
+    End Sub
+
 #End Region
 
 #Region "FrmB0110 表示条件"
@@ -398,7 +419,7 @@ Public Class RecordTests
     <Fact>
     Public Sub EntryRefusesEachMissingOrForbiddenInput()
         TestEnv.Reset()
-        Dim ok As String = Src("ok.pdf"), exe As String = Src("tool.EXE"), gone As String = Src("gone.pdf")
+        Dim exe As String = Src("tool.EXE"), gone As String = Src("gone.pdf")
         Dim ui As New UiDriver()
         ui.OnForm(Of FrmB0100)(Sub(f) f.btnAdd.PerformClick())
         ' Each step leaves the earlier checks satisfied and trips the next one.
@@ -409,13 +430,12 @@ Public Class RecordTests
                                                 End Sub).Answer(msg)
                      End Sub
         refuse(Sub(f) f.txtTrDt.Value = Nothing, "登録ファイルを選択してください。")
-        refuse(Sub(f) Drop(f.txtDrop, ok), "取引日付を入力してください。")
+        ' A name typed into the file box has no file behind it.
+        refuse(Sub(f) f.txtFile.Text = "typed.pdf", "取引日付を入力してください。")
         refuse(Sub(f) f.txtTrDt.Value = D0, "取引先を入力してください。")
         refuse(Sub(f) f.cmbTr.Text = New String("T"c, 50), "金額を入力してください。")
-        refuse(Sub(f)
-                   f.txtKin.Value = 100
-                   Drop(f.txtDrop, Src(New String("a"c, 247) & ".pdf"))
-               End Sub, "登録ファイルは250文字以内で入力してください。")
+        refuse(Sub(f) f.txtKin.Value = 100, "選択した登録ファイルが存在しません。")
+        refuse(Sub(f) Drop(f.txtDrop, Src(New String("a"c, 247) & ".pdf")), "登録ファイルは250文字以内で入力してください。")
         ' The built name is 69 characters before the extension.
         refuse(Sub(f) Drop(f.txtDrop, Src("x." & New String("e"c, 31))), "電子取引ファイルは100文字以内で入力してください。")
         refuse(Sub(f) Drop(f.txtFile, exe), "登録できない拡張子　：　exe,bat,cmd,com,vbs,js,msi")

@@ -106,6 +106,48 @@ Public Class StartupModeTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptyServerEntryAsksForTheServer()
+        TestEnv.Reset()
+        TestEnv.SetConfig("DenshiTorihikiMngSQLServerFlg", "1")
+        File.WriteAllText(Path.Combine(ExeDir, "SQLServerEntry.txt"), "")
+        MakeServer("srv1")
+        Dim shown As String = Nothing
+        Dim ui As New UiDriver()
+        ui.OnForm(Of FrmA0200)(Sub(f)
+                                   shown = Field(Of TextBox)(f, "txtName").Text
+                                   Field(Of TextBox)(f, "txtName").Text = "srv1"
+                                   Field(Of Button)(f, "btnOk").PerformClick()
+                               End Sub) _
+          .OnForm(Of FrmB0100)(Sub(f) f.Close())
+        TestEnv.StartProgram(ui)
+        Assert.Equal("", shown)
+        Assert.Equal("サーバー上の会社", GlobalInfo.LOCALINFOList.GetName("COMPANYNM"))
+    End Sub
+
+    <Fact>
+    Public Sub AServerEntryThatCannotBeWrittenKeepsTheServerDialogOpen()
+        TestEnv.Reset()
+        TestEnv.SetConfig("DenshiTorihikiMngSQLServerFlg", "1")
+        Dim entry As String = Path.Combine(ExeDir, "SQLServerEntry.txt")
+        ' A folder in the file's place: the write is refused, as in a folder the user may not write to.
+        Directory.CreateDirectory(entry)
+        MakeServer("srv1")
+        Dim ui As New UiDriver()
+        ui.OnForm(Of FrmA0200)(Sub(f)
+                                   Field(Of TextBox)(f, "txtName").Text = "srv1"
+                                   Field(Of Button)(f, "btnOk").PerformClick()
+                               End Sub) _
+          .Answer("WriteFileServerEntry") _
+          .OnForm(Of FrmA0200)(Sub(f)
+                                   Directory.Delete(entry)
+                                   Field(Of Button)(f, "btnOk").PerformClick()
+                               End Sub) _
+          .OnForm(Of FrmB0100)(Sub(f) f.Close())
+        TestEnv.StartProgram(ui)
+        Assert.Equal({"srv1"}, File.ReadAllLines(entry))
+    End Sub
+
+    <Fact>
     Public Sub ASecondFailedConnectionEndsTheProgram()
         TestEnv.Reset()
         File.WriteAllText(Path.Combine(ExeDir, "SQLServerEntry.txt"), "nosrv" & vbCrLf)

@@ -71,6 +71,15 @@ Public Module TestEnv
         End Using
     End Function
 
+    ''' <summary>How many handles this process holds on a database file of the program's folder: an open connection holds one.</summary>
+    Public Function OpenHandles(mdb As String) As Integer
+        Dim psi As New Diagnostics.ProcessStartInfo("ls", "-l /proc/" & Diagnostics.Process.GetCurrentProcess().Id & "/fd") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8}
+        Using p = Diagnostics.Process.Start(psi)
+            Return p.StandardOutput.ReadToEnd().Split(ChrW(10)).Count(Function(l) l.EndsWith(" -> " & Path.Combine(ExeDir, "MDB", mdb)))
+        End Using
+    End Function
+
     ''' <summary>Sets a LOCALINFO value in the user database.</summary>
     Public Sub SetLocal(key As String, value As String)
         Sql("DCUser.mdb", "UPDATE LOCALINFO SET KEYNAME = ? WHERE KEYCD = ?", value, key)
