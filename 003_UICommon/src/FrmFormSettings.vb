@@ -26,8 +26,7 @@ Public Class FrmFormSettings
 
     ''' <summary>
     ''' These are the sums of every monitor's height and of every monitor's width, whatever the
-    ''' layout. Two 1920 x 1080 screens side by side give 3840 x 2160. The range check in
-    ''' showListData uses the desktop's bounds, not these sums.
+    ''' layout. Two 1920 x 1080 screens side by side give 3840 x 2160.
     ''' </summary>
     Dim _TerminalHeight As Integer
     Dim _TerminalWidth As Integer
@@ -64,7 +63,8 @@ Public Class FrmFormSettings
         Try
 
             FormInitialize()
-            ' The monitors are listed before the forms.
+            ' The terminal totals must be filled before showListData uses them for the range
+            ' check.
             showTerminalListData()
             showListData()
 
@@ -299,7 +299,7 @@ Public Class FrmFormSettings
                         .Cells(i, listTerminalCol.dev).Value = scr.DeviceName
                         .Cells(i, listTerminalCol.size).Value = scr.Bounds.Width & " x " & scr.Bounds.Height
                         ' The totals are only added to and never reset, so this method must run
-                        ' once per form instance.
+                        ' once per form instance, before showListData reads them.
                         _TerminalHeight += scr.Bounds.Height
                         _TerminalWidth += scr.Bounds.Width
                         i += 1
@@ -373,14 +373,14 @@ Public Class FrmFormSettings
                     .Cells(dispRowCount, listCol.size).Value = getXmlAttrValue(node, "width") & ", " & getXmlAttrValue(node, "height")
                     .Cells(dispRowCount, listCol.pos).Value = getXmlAttrValue(node, "left") & ", " & getXmlAttrValue(node, "top")
 
-                    ' A position is flagged when top or left lies outside the desktop that all
-                    ' monitors make up. Missing or non-numeric attributes parse to 0. A value too
-                    ' large for Integer makes CInt throw, and the catch below stops filling the
-                    ' list.
-                    If (CInt(Val(getXmlAttrValue(node, "top") & "")) >= SystemInformation.VirtualScreen.Top AndAlso
-                        CInt(Val(getXmlAttrValue(node, "left") & "")) >= SystemInformation.VirtualScreen.Left AndAlso
-                        CInt(Val(getXmlAttrValue(node, "top") & "")) <= SystemInformation.VirtualScreen.Bottom AndAlso
-                        CInt(Val(getXmlAttrValue(node, "left") & "")) <= SystemInformation.VirtualScreen.Right) = False Then
+                    ' A position is flagged when top or left is negative or exceeds the summed
+                    ' monitor height or width. Missing or non-numeric attributes parse to 0 and
+                    ' are never flagged. A value too large for Integer makes CInt throw, and the
+                    ' catch below stops filling the list.
+                    If (CInt(Val(getXmlAttrValue(node, "top") & "")) >= 0 AndAlso
+                        CInt(Val(getXmlAttrValue(node, "left") & "")) >= 0 AndAlso
+                        CInt(Val(getXmlAttrValue(node, "top") & "")) <= _TerminalHeight AndAlso
+                        CInt(Val(getXmlAttrValue(node, "left") & "")) <= _TerminalWidth) = False Then
                         .Cells(dispRowCount, listCol.pos).ForeColor = Color.Red
                         .Cells(dispRowCount, listCol.pos).BackColor = Color.Yellow
                     End If
