@@ -86,20 +86,8 @@ Public Class StartupModeTests
 
     <Fact>
     Public Sub AnUnreachableServerIsAskedForAgainWithTheStoredName()
-        TestEnv.Reset()
-        TestEnv.SetConfig("DenshiTorihikiMngSQLServerFlg", "1")
-        File.WriteAllText(Path.Combine(ExeDir, "SQLServerEntry.txt"), "nosrv" & vbCrLf)
-        MakeServer("srv1")
-        Dim shown As String = Nothing
         Dim ui As New UiDriver()
-        ui.Answer("【サーバー情報：nosrv】") _
-          .OnForm(Of FrmA0200)(Sub(f)
-                                   shown = Field(Of TextBox)(f, "txtName").Text
-                                   Field(Of TextBox)(f, "txtName").Text = "srv1"
-                                   Field(Of Button)(f, "btnOk").PerformClick()
-                               End Sub) _
-          .OnForm(Of FrmB0100)(Sub(f) f.Close())
-        TestEnv.StartProgram(ui)
+        Dim shown As String = StartWithServerEntry("nosrv" & vbCrLf, ui.Answer("【サーバー情報：nosrv】"))
         Assert.Equal("nosrv", shown)
         Assert.Contains("サーバー接続エラー", ui.Messages(0))
         Assert.Equal("サーバー上の会社", GlobalInfo.LOCALINFOList.GetName("COMPANYNM"))
@@ -107,19 +95,7 @@ Public Class StartupModeTests
 
     <Fact>
     Public Sub AnEmptyServerEntryAsksForTheServer()
-        TestEnv.Reset()
-        TestEnv.SetConfig("DenshiTorihikiMngSQLServerFlg", "1")
-        File.WriteAllText(Path.Combine(ExeDir, "SQLServerEntry.txt"), "")
-        MakeServer("srv1")
-        Dim shown As String = Nothing
-        Dim ui As New UiDriver()
-        ui.OnForm(Of FrmA0200)(Sub(f)
-                                   shown = Field(Of TextBox)(f, "txtName").Text
-                                   Field(Of TextBox)(f, "txtName").Text = "srv1"
-                                   Field(Of Button)(f, "btnOk").PerformClick()
-                               End Sub) _
-          .OnForm(Of FrmB0100)(Sub(f) f.Close())
-        TestEnv.StartProgram(ui)
+        Dim shown As String = StartWithServerEntry("", New UiDriver())
         Assert.Equal("", shown)
         Assert.Equal("サーバー上の会社", GlobalInfo.LOCALINFOList.GetName("COMPANYNM"))
     End Sub
@@ -281,6 +257,26 @@ Public Class StartupModeTests
         Sql(Path.Combine(dir, "DCUser.mdb"), "UPDATE LOCALINFO SET KEYNAME = ? WHERE KEYCD = ?", "サーバー上の会社", "COMPANYNM")
         Sql(Path.Combine(dir, "DCUser.mdb"), "UPDATE LOCALINFO SET KEYNAME = ? WHERE KEYCD = ?", "1", "BACKUP_WARNING_PATH_CHK")
     End Sub
+
+    ''' <summary>
+    ''' Starts in SQL Server mode with entry in SQLServerEntry.txt; after ui's own steps the server dialog is answered
+    ''' with the server srv1. Returns the name that the dialog showed.
+    ''' </summary>
+    Private Function StartWithServerEntry(entry As String, ui As UiDriver) As String
+        TestEnv.Reset()
+        TestEnv.SetConfig("DenshiTorihikiMngSQLServerFlg", "1")
+        File.WriteAllText(Path.Combine(ExeDir, "SQLServerEntry.txt"), entry)
+        MakeServer("srv1")
+        Dim shown As String = Nothing
+        ui.OnForm(Of FrmA0200)(Sub(f)
+                                   shown = Field(Of TextBox)(f, "txtName").Text
+                                   Field(Of TextBox)(f, "txtName").Text = "srv1"
+                                   Field(Of Button)(f, "btnOk").PerformClick()
+                               End Sub) _
+          .OnForm(Of FrmB0100)(Sub(f) f.Close())
+        TestEnv.StartProgram(ui)
+        Return shown
+    End Function
 
     ''' <summary>Starts the program's exe beside the tests on the same display.</summary>
     Private Function StartExe(runtime As String) As Diagnostics.Process
