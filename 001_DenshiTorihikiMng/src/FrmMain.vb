@@ -49,8 +49,8 @@ Public Class FrmMain
                 ' The server list dialog must return OK. Any other result ends the program before
                 ' the databases are touched.
                 If chk_sqlserveraddr = False Then
-                    Using play As New FrmA0200
-                        Dim rtn2 As DialogResult = play.ShowDialog(Me)
+                    Using dlg As New FrmA0200
+                        Dim rtn2 As DialogResult = dlg.ShowDialog(Me)
                         If rtn2 <> DialogResult.OK Then
                             UICommon.MsgUtility.ShowErrMessage(Me, "サーバー情報が未登録の為、処理を終了します。", "強制終了メッセージ")
                             End
@@ -83,9 +83,9 @@ Public Class FrmMain
                 ' shown the error.
                 If GlobalInfo.SQLServerFlg Then
                     Dim sqlserveraddr As String = checkSQLServerEntryNG()
-                    Using play As New FrmA0200()
-                        play.ServerIP = sqlserveraddr
-                        Dim rtn As DialogResult = play.ShowDialog(Me)
+                    Using dlg As New FrmA0200()
+                        dlg.ServerIP = sqlserveraddr
+                        Dim rtn As DialogResult = dlg.ShowDialog(Me)
                         ' Any result other than Cancel retries initialization once. A second
                         ' failure ends the program without a message.
                         If rtn = DialogResult.Cancel Then
@@ -150,8 +150,8 @@ Public Class FrmMain
                 Dim ischkbackuppath As Boolean = checkBackupPath()
                 If ischkbackuppath = False Then
                     'ダイアログのパスを確認し保存
-                    Using play As New FrmC0500
-                        Dim rtn As DialogResult = play.ShowDialog()
+                    Using dlg As New FrmC0500
+                        dlg.ShowDialog()
                     End Using
                 End If
 
