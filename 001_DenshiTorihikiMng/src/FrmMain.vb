@@ -700,7 +700,7 @@ Public Class FrmMain
     Private Function remakeDenshiFolder_1_0_3() As Boolean
         ' The progress dialog wraps the whole migration. Every Return inside closes it through
         ' Using.
-        Using dialg As UICommon.ProgressDialog = PrjCommonFunc.ShowProgressDialog_BarHidden(Me, "バージョンアップ中です。" & vbCrLf & "しばらくお待ちください…", "")
+        Using dlg As UICommon.ProgressDialog = PrjCommonFunc.ShowProgressDialog_BarHidden(Me, "バージョンアップ中です。" & vbCrLf & "しばらくお待ちください…", "")
             ' 存在チェック
             Dim denshichouboSavePath As String = Trim(GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH") & "")
             ' With no save path configured there are no files to move, so True is returned and the
@@ -732,7 +732,7 @@ Public Class FrmMain
                     ' into an extra subfolder named by D01SEQ under the same <D01TR> folder.
                     For Each dr As DataRow In dtD01.Rows
                         ' 電子取引のデータを取得
-                        Dim keikaRireki As String = Trim(dr("D01KBN") & "")
+                        Dim kbn As String = Trim(dr("D01KBN") & "")
                         Dim trDate As String = ""
                         ' D01TRDT is a yyyyMMdd number. It is formatted as 0000/00/00 so CDate can
                         ' parse it, and only yyyyMM is kept as the folder name. A zero or blank
@@ -740,17 +740,17 @@ Public Class FrmMain
                         If Val(dr("D01TRDT") & "") > 0 Then
                             trDate = CDate(Val(dr("D01TRDT") & "").ToString("0000/00/00")).ToString("yyyyMM")
                         End If
-                        Dim denshiTorihikiNM As String = Trim(dr("D01TR") & "")
+                        Dim trNM As String = Trim(dr("D01TR") & "")
                         ' Val ignores trailing non-numeric text, and CDec(...).ToString gives
                         ' plain digits for the folder name.
                         Dim denshiTorihikiNO As String = CDec(Val(dr("D01SEQ") & "")).ToString
-                        Dim denshiTokkaiNM As String = Trim(dr("D01DENSHINM") & "")
+                        Dim denshiNM As String = Trim(dr("D01DENSHINM") & "")
 
                         ' 旧パス情報、新パス情報の作成
-                        Dim trPath As String = Path.Combine(denshichouboSavePath, keikaRireki, trDate, denshiTorihikiNM)
-                        Dim orgFilePath As String = Path.Combine(trPath, denshiTokkaiNM)
-                        Dim trPath2 As String = Path.Combine(denshichouboSavePath, keikaRireki, trDate, denshiTorihikiNM, denshiTorihikiNO)
-                        Dim destFilePath As String = Path.Combine(trPath2, denshiTokkaiNM)
+                        Dim trPath As String = Path.Combine(denshichouboSavePath, kbn, trDate, trNM)
+                        Dim orgFilePath As String = Path.Combine(trPath, denshiNM)
+                        Dim trPath2 As String = Path.Combine(denshichouboSavePath, kbn, trDate, trNM, denshiTorihikiNO)
+                        Dim destFilePath As String = Path.Combine(trPath2, denshiNM)
 
                         Try
                             writeLogForVU103("▽▽▽ディレクトリ構成の再構築を開始します。　（電子取引番号：" & denshiTorihikiNO & "）▽▽▽")
