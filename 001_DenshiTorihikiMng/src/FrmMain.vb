@@ -45,13 +45,11 @@ Public Class FrmMain
 
             If GlobalInfo.SQLServerFlg Then
                 '■サーバー設定ファイルが存在するかチェックする
-                Dim chk_sqlserveraddr As Boolean = checkSQLServerEntry()
                 ' The server list dialog must return OK. Any other result ends the program before
                 ' the databases are touched.
-                If chk_sqlserveraddr = False Then
+                If checkSQLServerEntry() = False Then
                     Using dlg As New FrmA0200
-                        Dim rtn2 As DialogResult = dlg.ShowDialog(Me)
-                        If rtn2 <> DialogResult.OK Then
+                        If dlg.ShowDialog(Me) <> DialogResult.OK Then
                             UICommon.MsgUtility.ShowErrMessage(Me, "サーバー情報が未登録の為、処理を終了します。", "強制終了メッセージ")
                             End
                         End If
@@ -67,8 +65,7 @@ Public Class FrmMain
             ' their paths.
             If Not GlobalInfo.SQLServerFlg Then
                 '■作業フォルダにデータMDBをHDからコピーする
-                Dim rtn As Boolean = makeDataMDB()
-                If rtn = False Then
+                If makeDataMDB() = False Then
                     UICommon.MsgUtility.ShowErrMessage(Me, "必要なファイル(データMDB)がありませんでした。処理を終了します。", "強制終了メッセージ")
                     End
                 End If
@@ -85,10 +82,9 @@ Public Class FrmMain
                     Dim sqlserveraddr As String = checkSQLServerEntryNG()
                     Using dlg As New FrmA0200()
                         dlg.ServerIP = sqlserveraddr
-                        Dim rtn As DialogResult = dlg.ShowDialog(Me)
                         ' Any result other than Cancel retries initialization once. A second
                         ' failure ends the program without a message.
-                        If rtn = DialogResult.Cancel Then
+                        If dlg.ShowDialog(Me) = DialogResult.Cancel Then
                             UICommon.MsgUtility.ShowErrMessage(Me, "処理を終了します。", "強制終了メッセージ")
                             End
                         Else
@@ -105,8 +101,7 @@ Public Class FrmMain
 
             If Not GlobalInfo.SQLServerFlg Then
                 '■DBのバージョンアップ用処理
-                Dim rtn As Boolean = dbVersionUp()
-                If rtn = False Then
+                If dbVersionUp() = False Then
                     UICommon.MsgUtility.ShowErrMessage(Me, "バージョンアップ処理に失敗しました。処理を終了します。", "強制終了メッセージ")
                     End
                 End If
@@ -135,8 +130,7 @@ Public Class FrmMain
             '■ログインフォームを表示
             If GlobalInfo.LOCALINFOList.GetName("LOGINKBN") = "1" Then
                 'OKの場合は遷移、それ以外の場合は終了
-                Dim rtn As DialogResult = FrmA0010.ShowDialog()
-                If rtn <> DialogResult.OK Then
+                If FrmA0010.ShowDialog() <> DialogResult.OK Then
                     End
                 End If
             Else
@@ -147,8 +141,7 @@ Public Class FrmMain
             '■バックアップのパス確認
             If PrjCommonFunc.hasAdminKengen = True Then
                 'バックアップフォルダパスを含んだ状態でバックアップ時の警告メッセージが表示されるか確認
-                Dim ischkbackuppath As Boolean = checkBackupPath()
-                If ischkbackuppath = False Then
+                If checkBackupPath() = False Then
                     'ダイアログのパスを確認し保存
                     Using dlg As New FrmC0500
                         dlg.ShowDialog()
@@ -203,20 +196,17 @@ Public Class FrmMain
             If initflg = 1 Then
 
                 If GlobalInfo.SQLServerFlg Then
-                    Dim ini As Boolean = setinitSQLServer()
-                    If ini = False Then
+                    If setinitSQLServer() = False Then
                         Return False
                     End If
                 Else
-                    Dim ini As Boolean = setinitMDB()
-                    If ini = False Then
+                    If setinitMDB() = False Then
                         Return False
                     End If
                 End If
 
                 'マスタデータを取得
-                Dim rtn As Boolean = getMSTData()
-                If rtn = False Then
+                If getMSTData() = False Then
                     Return False
                 End If
             End If
