@@ -66,8 +66,7 @@ Module PrjCommonFunc
             Dim logHojiKago_AsInt As Integer = Val(logHojiKago.ToString("yyyyMMdd"))
 
             For Each fileName In Directory.GetFiles(My.Application.Info.DirectoryPath, "*_" & logKbn & ".log")
-                Dim backUpFileName = Path.GetFileName(fileName)
-                Dim logYmdAsInt = GetLogYmdByFileName(backUpFileName)
+                Dim logYmdAsInt = GetLogYmdByFileName(Path.GetFileName(fileName))
                 If logYmdAsInt <= 0 Then Continue For
 
                 ' 最古日付より古ければ削除する
@@ -205,11 +204,10 @@ Module PrjCommonFunc
             .PCNAME = GetTermID()
         End With
 
-        Dim user_dac = New LOGINFODA
+        Dim daLog = New LOGINFODA
         Using cnUser = New OleDb.OleDbConnection(MdbAccess.ConnectionString_UserMdb)
             cnUser.Open()
-            Dim ret As Integer = user_dac.Insert(model, cnUser)
-            If ret <= 0 Then
+            If daLog.Insert(model, cnUser) <= 0 Then
                 UICom.MsgUtility.ShowErrMessage(owner, "ログの登録に失敗しました。", "登録エラー")
             End If
             cnUser.Close()
@@ -564,8 +562,7 @@ Module PrjCommonFunc
                 cmb.Add(null_code, null_value)
             End If
 
-            Dim prmList = GlobalInfo.LOCALINFOList.GetListByTop(KEYCD)
-            For Each model In prmList
+            For Each model In GlobalInfo.LOCALINFOList.GetListByTop(KEYCD)
                 cmb.Add(model.KEYCD, model.KEYNAME)
             Next
         Catch ex As Exception
