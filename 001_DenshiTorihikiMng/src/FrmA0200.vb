@@ -176,12 +176,12 @@ Public Class FrmA0200
 
             ' CreateText creates the file or overwrites an existing one, so the file holds only
             ' the latest entry.
-            Dim text = primaryFile.CreateText
+            Dim writer = primaryFile.CreateText
 
             ' The trimmed value is written as a single line.
-            text.WriteLine(txtName.Text.Trim)
-            text.Flush()
-            text.Close()
+            writer.WriteLine(txtName.Text.Trim)
+            writer.Flush()
+            writer.Close()
 
             Return True
         Catch ex As Exception
