@@ -27,8 +27,8 @@ Public Class FrmB0200
         Kin = 7
         AddDt = 8
         AddUser = 9
-        RerekiUpDt = 10
-        RerekiUpUser = 11
+        RirekiUpDt = 10
+        RirekiUpUser = 11
         DeleteFlg = 12
         RirekiSeq = 13
         ''' <summary>
@@ -320,17 +320,17 @@ Public Class FrmB0200
             ' Requires the button column and an existing row. On an empty sheet the active row
             ' index is negative.
             If Me.spdMain_Sheet1.ActiveColumnIndex = colIndex.Open And Me.spdMain_Sheet1.ActiveRowIndex >= 0 Then
-                Dim shE As FarPoint.Win.Spread.SheetView
-                shE = Me.spdMain_Sheet1
+                Dim sheet As FarPoint.Win.Spread.SheetView
+                sheet = Me.spdMain_Sheet1
 
                 ' 該当行の情報を取得
-                Dim UploadKbn = Trim(shE.Cells(shE.ActiveRowIndex, colIndex.Kbn).Value & "")
+                Dim UploadKbn = Trim(sheet.Cells(sheet.ActiveRowIndex, colIndex.Kbn).Value & "")
                 ' An empty TrDt cell gives CDate the default date, so the folder becomes "000101".
                 ' For a non-empty cell, "2024/01/15" becomes "202401".
-                Dim NengetsuDate = CDate(shE.Cells(shE.ActiveRowIndex, colIndex.TrDt).Value).ToString("yyyyMM")
-                Dim Torihiki = Trim(shE.Cells(shE.ActiveRowIndex, colIndex.Tr).Value & "")
-                Dim Seq = Trim(shE.Cells(shE.ActiveRowIndex, colIndex.RirekiSeq).Value & "")
-                Dim DenshiFilename = Trim(shE.Cells(shE.ActiveRowIndex, colIndex.File).Value & "")
+                Dim NengetsuDate = CDate(sheet.Cells(sheet.ActiveRowIndex, colIndex.TrDt).Value).ToString("yyyyMM")
+                Dim Torihiki = Trim(sheet.Cells(sheet.ActiveRowIndex, colIndex.Tr).Value & "")
+                Dim Seq = Trim(sheet.Cells(sheet.ActiveRowIndex, colIndex.RirekiSeq).Value & "")
+                Dim DenshiFilename = Trim(sheet.Cells(sheet.ActiveRowIndex, colIndex.File).Value & "")
 
                 ' 格納先フォルダ作成
                 Dim folder_rireki As String = Path.Combine(GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH"), "rireki")      ' 1段目
@@ -366,7 +366,7 @@ Public Class FrmB0200
                 File.Copy(folder_name, folder_TempTorihiki, True)
 
                 '実行
-                Dim ps As System.Diagnostics.Process = System.Diagnostics.Process.Start(folder_TempTorihiki)
+                System.Diagnostics.Process.Start(folder_TempTorihiki)
 
             End If
 
@@ -425,13 +425,13 @@ Public Class FrmB0200
                 txtSeq.Text = CStr(EditSeq)
 
                 ' データ取得＆表示
-                Dim gyomuKikan As New D02RIREKIDA
+                Dim rirekiDA As New D02RIREKIDA
                 MdbAccess.setDataSource_DataMdb()
                 conn = MdbAccess.CreateConnection(MdbAccess.ConnectionString_DataMdb)
                 conn.Open()
 
                 '一覧用データ取得
-                Dim dt As DataTable = gyomuKikan.GetDataB0200(EditSeq, conn)
+                Dim dt As DataTable = rirekiDA.GetDataB0200(EditSeq, conn)
 
                 '件数設定
                 lblKenSuu.Text = "件数 ： " & CStr(dt.Rows.Count)
@@ -508,13 +508,13 @@ Public Class FrmB0200
                     If Val(tblRow("D02RUPDDT") & "") > 0 Then dRirekiUpDay = CInt(Val(tblRow("D02RUPDDT") & "")).ToString("0000/00/00")
                     Dim dRirekiUpTime As String = String.Empty
                     If Val(tblRow("D02RUPDTM") & "") > 0 Then dRirekiUpTime = CInt(Val(tblRow("D02RUPDTM") & "")).ToString("00:00:00")
-                    spdMain_Sheet1.Cells(r, colIndex.RerekiUpDt).Value = Trim(dRirekiUpDay & " " & dRirekiUpTime & "")      ' 最終更新日時
+                    spdMain_Sheet1.Cells(r, colIndex.RirekiUpDt).Value = Trim(dRirekiUpDay & " " & dRirekiUpTime & "")      ' 最終更新日時
 
                     tmpUserId = GlobalInfo.USERINFOList.GetName(Trim(tblRow("D02RUPDUSERID") & ""))
                     If tmpUserId <> "" Then
-                        spdMain_Sheet1.Cells(r, colIndex.RerekiUpUser).Value = tmpUserId                                    ' 最終更新者
+                        spdMain_Sheet1.Cells(r, colIndex.RirekiUpUser).Value = tmpUserId                                    ' 最終更新者
                     Else
-                        spdMain_Sheet1.Cells(r, colIndex.RerekiUpUser).Value = Trim(tblRow("D02RUPDUSERID") & "")           ' 最終更新者
+                        spdMain_Sheet1.Cells(r, colIndex.RirekiUpUser).Value = Trim(tblRow("D02RUPDUSERID") & "")           ' 最終更新者
                     End If
 
                     ' 削除フラグが立っている場合
