@@ -160,8 +160,8 @@ Public Class FrmB0210
             ' Archive layout: save path\rireki\区分\yyyyMM\取引先\履歴番号\file name. The order of the
             ' Combine calls must match that layout.
             Dim rootDir As String = IO.Path.Combine(GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH"), "rireki")
-            Dim kindDir As String = IO.Path.Combine(rootDir, denshiKbn)
-            Dim trdtDir As String = IO.Path.Combine(kindDir, denshiTrDt)
+            Dim kbnDir As String = IO.Path.Combine(rootDir, denshiKbn)
+            Dim trdtDir As String = IO.Path.Combine(kbnDir, denshiTrDt)
             Dim trDir As String = IO.Path.Combine(trdtDir, denshiTr)
             Dim rirekiDir As String = IO.Path.Combine(trDir, denshiRirekiSeq)
             Dim denshiPath As String = IO.Path.Combine(rirekiDir, denshiFile)
@@ -177,12 +177,12 @@ Public Class FrmB0210
 
 
             'コピー先フォルダの作成
-            Dim strCrrentDate As String = Now.ToString("yyyyMMddHHmmss")
+            Dim strCurrentDate As String = Now.ToString("yyyyMMddHHmmss")
 
-            Dim strCopyFile As String = IO.Path.Combine(CopyDir, strCrrentDate)
-            IO.Directory.CreateDirectory(strCopyFile)
+            Dim strCopyFolder As String = IO.Path.Combine(CopyDir, strCurrentDate)
+            IO.Directory.CreateDirectory(strCopyFolder)
 
-            Dim strCopyPath As String = IO.Path.Combine(strCopyFile, denshiFile)
+            Dim strCopyPath As String = IO.Path.Combine(strCopyFolder, denshiFile)
             ' Only a copy is handed to the viewer, so the archived file itself is never opened or
             ' locked.
             System.IO.File.Copy(denshiPath, strCopyPath, True)
@@ -237,7 +237,7 @@ Public Class FrmB0210
         Try
             Using dialog = ShowProgressDialog_BarHidden(Me, "表示中です。" & ControlChars.CrLf & _
                                                                "しばらくお待ちください…", "")
-                Dim dtClass As New D02RIREKIDA
+                Dim rirekiDA As New D02RIREKIDA
 
                 Dim dt As Data.DataTable
                 Dim cn As New Data.OleDb.OleDbConnection
@@ -248,7 +248,7 @@ Public Class FrmB0210
                 cn.Open()
 
                 Try
-                    dt = dtClass.GetData(EditSeq, cn)
+                    dt = rirekiDA.GetData(EditSeq, cn)
                 Finally
                     cn.Close()
                 End Try
