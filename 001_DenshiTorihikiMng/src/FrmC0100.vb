@@ -222,12 +222,12 @@ Public Class FrmC0100
                 Return
             End If
 
-            Using lFrmLocalInof As New FrmM0200
-                Dim ret As DialogResult = lFrmLocalInof.ShowDialog
+            Using lFrmLocalInfo As New FrmM0200
+                Dim ret As DialogResult = lFrmLocalInfo.ShowDialog
                 If ret = Windows.Forms.DialogResult.OK Then
                     ' Only a child reporting reset mode "1" closes this menu with OK. Any other
                     ' result leaves the menu open with EditResetMode unchanged.
-                    If lFrmLocalInof.EditResetMode = "1" Then
+                    If lFrmLocalInfo.EditResetMode = "1" Then
                         Me.EditResetMode = 1
                         Me.DialogResult = Windows.Forms.DialogResult.OK
                         ' Disposing closes the menu from inside the Using block. The Finally still
