@@ -349,11 +349,11 @@ Public Class FrmC0200
     Private Function entryBackupDtData(backupDt As DateTime) As Boolean
         Dim daLocal As LOCALINFODA = New LOCALINFODA
         'オリジナルのDBから一覧データ取得
-        Using canConnLocal As New System.Data.OleDb.OleDbConnection(MdbAccess.ConnectionString_UserMdb)
-            canConnLocal.Open()
+        Using connLocal As New System.Data.OleDb.OleDbConnection(MdbAccess.ConnectionString_UserMdb)
+            connLocal.Open()
 
             'KEY行のデータを取得する
-            Dim dtLocal As DataTable = daLocal.GetData("BACKUP_DT", canConnLocal)
+            Dim dtLocal As DataTable = daLocal.GetData("BACKUP_DT", connLocal)
             ' The BACKUP_DT row must already exist. It is only updated, never inserted.
             If dtLocal.Rows.Count <= 0 Then
                 MsgUtility.ShowErrMessage(Me, "システム設定にバックアップ実行日がありません。", "マスタの確認")
@@ -368,20 +368,20 @@ Public Class FrmC0200
             model.KEYNAME = backupDt.ToString("yyyy/MM/dd")
             model.BIKO = dtLocal.Rows(0)("BIKO") & ""
             ' An empty or null SORTNO makes CDec throw, which is caught as a backup failure.
-            model.SORTNO = CDec(CStr(dtLocal.Rows(0)("SORTNO") & ""))
+            model.SORTNO = CDec(dtLocal.Rows(0)("SORTNO") & "")
             model.ADDKAFLG = dtLocal.Rows(0)("ADDKAFLG") & ""
             model.UPDKAFLG = dtLocal.Rows(0)("UPDKAFLG") & ""
             model.DELKAFLG = dtLocal.Rows(0)("DELKAFLG") & ""
             model.UPDID = GlobalInfo.USERINFOList.ItemsByKey("USE").UPDID
 
             '更新
-            Dim updCnt As Integer = daLocal.UpdateA0300(model, canConnLocal)
+            Dim updCnt As Integer = daLocal.UpdateA0300(model, connLocal)
             If updCnt <= 0 Then
                 MsgUtility.ShowErrMessage(Me, "更新に失敗しました。", "更新エラー")
                 Return False
             End If
 
-            canConnLocal.Close()
+            connLocal.Close()
         End Using
         Return True
     End Function
