@@ -154,8 +154,8 @@ Public Class FrmC0400
             ' The history folder sits inside the save folder but is not listed in the database, so
             ' it is removed in its own step.
             Dim rirekiPath As String = IO.Path.Combine(GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH"), "rireki")
-            Dim passName As String = String.Empty
-            Dim acceptDbCn As New OleDb.OleDbConnection
+            Dim folderPath As String = String.Empty
+            Dim dataDbCn As New OleDb.OleDbConnection
             Try
                 Dim d01 As New D01DENSHIDA
                 Dim dt01 As DataTable
@@ -165,42 +165,42 @@ Public Class FrmC0400
                 ' The folder names are read from the data database, so these folders must be
                 ' deleted while that database still exists, before its file is deleted further
                 ' down.
-                acceptDbCn = MdbAccess.CreateConnection(MdbAccess.ConnectionString_DataMdb)
-                acceptDbCn.Open()
+                dataDbCn = MdbAccess.CreateConnection(MdbAccess.ConnectionString_DataMdb)
+                dataDbCn.Open()
 
                 ' Each D01KBN value names a folder directly under the save folder. The second
                 ' query does the same for D01TRDT.
-                dt01 = d01.GetDataC0400Kbn(acceptDbCn)
+                dt01 = d01.GetDataC0400Kbn(dataDbCn)
 
                 For Each r As DataRow In dt01.Rows
-                    passName = IO.Path.Combine(savePath, Trim(CStr((r("D01KBN")) & "")))
-                    If IO.Directory.Exists(passName) Then
+                    folderPath = IO.Path.Combine(savePath, Trim(r("D01KBN") & ""))
+                    If IO.Directory.Exists(folderPath) Then
                         ' The recursive delete removes the contents too. A file held open
                         ' elsewhere raises an exception here.
-                        IO.Directory.Delete(passName, True)
+                        IO.Directory.Delete(folderPath, True)
                     End If
                 Next
 
-                dt01 = d01.GetDataC0400TrDt(acceptDbCn)
+                dt01 = d01.GetDataC0400TrDt(dataDbCn)
                 For Each r As DataRow In dt01.Rows
-                    passName = IO.Path.Combine(savePath, Trim(CStr((r("D01TRDT")) & "")))
-                    If IO.Directory.Exists(passName) Then
-                        IO.Directory.Delete(passName, True)
+                    folderPath = IO.Path.Combine(savePath, Trim(r("D01TRDT") & ""))
+                    If IO.Directory.Exists(folderPath) Then
+                        IO.Directory.Delete(folderPath, True)
                     End If
                 Next
 
                 ' The connection must be closed before the data database file is deleted below, or
                 ' that delete fails on the locked file.
-                acceptDbCn.Close()
-                acceptDbCn.Dispose()
+                dataDbCn.Close()
+                dataDbCn.Dispose()
 
             Catch ex As Exception
-                ' passName holds the last folder attempted, which is the one that failed.
-                MsgUtility.ShowWarningMessage(Me, "フォルダ削除に失敗しました。" & vbCrLf & "フォルダもしくはフォルダ内のファイルが開かれている可能性があります。" & vbCrLf & "開いていないことを確認後、再度実行してください。" & vbCrLf & vbCrLf & "対象フォルダ： " & passName, "削除エラー")
+                ' folderPath holds the last folder attempted, which is the one that failed.
+                MsgUtility.ShowWarningMessage(Me, "フォルダ削除に失敗しました。" & vbCrLf & "フォルダもしくはフォルダ内のファイルが開かれている可能性があります。" & vbCrLf & "開いていないことを確認後、再度実行してください。" & vbCrLf & vbCrLf & "対象フォルダ： " & folderPath, "削除エラー")
                 ' Each step stops the whole reset at its first failure. Items already deleted stay
                 ' deleted, and a rerun skips them through the Exists checks. The connection is
                 ' closed so that the rerun can delete the data database.
-                acceptDbCn.Dispose()
+                dataDbCn.Dispose()
                 Return False
             End Try
 
