@@ -1,5 +1,4 @@
 Imports UICommon
-Imports Common.LogUtility
 Public Class FrmC9900
 
 #Region "メンバ変数"
@@ -59,7 +58,6 @@ Public Class FrmC9900
     Private Enum colIndex_spdVer As Integer
         ''' <summary>
         ''' These values must match the column order in spdVer_Sheet1 (Ver, 更新日, 修正内容).
-        ''' FrmC9900_Shown addresses the same columns as 0, 1 and 2.
         ''' </summary>
         VER = 0
         UPDDT = 1
@@ -206,18 +204,18 @@ Public Class FrmC9900
 
             spdVer.SuspendLayout()
             'バージョン修正履歴用に設定
-            Dim vb As New FarPoint.Win.Spread.CellType.TextCellType
-            vb.WordWrap = True
-            vb.Multiline = True
+            Dim naiyoCellType As New FarPoint.Win.Spread.CellType.TextCellType
+            naiyoCellType.WordWrap = True
+            naiyoCellType.Multiline = True
             ' Word wrap and Multiline let a description containing CrLf display on several lines.
             ' getRowHeight sizes the row to match.
-            spdVer_Sheet1.Columns(2).CellType = vb
+            spdVer_Sheet1.Columns(colIndex_spdVer.UPDNAIYO).CellType = naiyoCellType
 
             For idx As Integer = 0 To spdVer_Sheet1.RowCount - 1
-                spdVer_Sheet1.Cells(idx, 0).Value = Me.VNAIYO(idx, 0)
-                spdVer_Sheet1.Cells(idx, 1).Value = Me.VNAIYO(idx, 1)
-                spdVer_Sheet1.Cells(idx, 2).Value = Me.VNAIYO(idx, 2)
-                spdVer_Sheet1.Cells(idx, 2).Row.Height = getRowHeight(Me.VNAIYO(idx, 2))
+                spdVer_Sheet1.Cells(idx, colIndex_spdVer.VER).Value = Me.VNAIYO(idx, 0)
+                spdVer_Sheet1.Cells(idx, colIndex_spdVer.UPDDT).Value = Me.VNAIYO(idx, 1)
+                spdVer_Sheet1.Cells(idx, colIndex_spdVer.UPDNAIYO).Value = Me.VNAIYO(idx, 2)
+                spdVer_Sheet1.Cells(idx, colIndex_spdVer.UPDNAIYO).Row.Height = getRowHeight(Me.VNAIYO(idx, 2))
             Next
 
             spdVer.ResumeLayout(True)
@@ -275,7 +273,7 @@ Public Class FrmC9900
             ' Registration and change open the same dialog, FrmA0100. Only gameMode differs
             ' between the two buttons.
             frm.gameMode = Enums.EditMode.addData
-            Dim result As System.Windows.Forms.DialogResult = frm.ShowDialog(Me)
+            frm.ShowDialog(Me)
 
         End Using
     End Sub
@@ -290,7 +288,7 @@ Public Class FrmC9900
         'ユーザー登録画面
         Using frm As New FrmA0100
             frm.gameMode = Enums.EditMode.editData
-            Dim result As System.Windows.Forms.DialogResult = frm.ShowDialog(Me)
+            frm.ShowDialog(Me)
 
         End Using
     End Sub
@@ -305,21 +303,21 @@ Public Class FrmC9900
     ''' </summary>
     Private Function getRowHeight(ByVal data As String) As Integer
         Try
-            Dim w As Integer = 1
+            Dim startPos As Integer = 1
             Dim curPos As Integer = 1
-            Dim rc As Integer = 1
+            Dim lineCount As Integer = 1
             Dim rowHeight As Integer = 18
 
             While (curPos > 0)
-                curPos = InStr(w, data, ControlChars.CrLf)
+                curPos = InStr(startPos, data, ControlChars.CrLf)
                 If curPos > 0 Then
-                    rc = rc + 1
+                    lineCount = lineCount + 1
                     ' The search resumes one character past the CR, so the same CrLf is not found
                     ' again.
-                    w = curPos + 1
+                    startPos = curPos + 1
                 End If
             End While
-            Return 18 * rc
+            Return rowHeight * lineCount
         Catch ex As Exception
             Throw
 
