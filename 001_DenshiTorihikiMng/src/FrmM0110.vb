@@ -2,9 +2,6 @@ Imports System.Reflection
 Imports System.Drawing.Printing
 Imports UICommon
 Imports UICommon.MsgUtility
-Imports PrjMConstants
-Imports PrjConsts
-Imports PrjCommonFunc
 Imports System.Data.OleDb
 
 Public Class FrmM0110
