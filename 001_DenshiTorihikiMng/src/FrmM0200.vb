@@ -226,9 +226,9 @@ Public Class FrmM0200
                 Exit Sub
             End If
 
-            Using setLocalForm As FrmC0400 = New FrmC0400
-                Dim buf As DialogResult = setLocalForm.ShowDialog()
-                If buf = Windows.Forms.DialogResult.OK Then
+            Using resetForm As FrmC0400 = New FrmC0400
+                Dim dlgRes As DialogResult = resetForm.ShowDialog()
+                If dlgRes = Windows.Forms.DialogResult.OK Then
                     ' The string "1" becomes the integer 1 through implicit conversion.
                     EditResetMode = "1"
                     Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -292,7 +292,7 @@ Public Class FrmM0200
     ''' </summary>
     Private Function showListData(ByVal selId As String) As Boolean
 
-        Dim fa As New LOCALINFODA
+        Dim daLocal As New LOCALINFODA
         Dim dt As New DataTable
         Dim rowIdx As Integer = 0
         Dim idx As Integer = 0
@@ -306,7 +306,7 @@ Public Class FrmM0200
 
             Using cn As OleDbConnection = New OleDbConnection(MdbAccess.ConnectionString_UserMdb)
                 cn.Open()
-                dt = fa.GetListData(cn)
+                dt = daLocal.GetListData(cn)
                 cn.Close()
             End Using
 
@@ -472,10 +472,10 @@ Public Class FrmM0200
             selKey = spdMain_Sheet1.Cells(spdMain_Sheet1.ActiveRowIndex + 1, colIndex.KEYCD).Value & ""
         End If
 
-        Dim fa As New LOCALINFODA
+        Dim daLocal As New LOCALINFODA
         Using cn As OleDbConnection = New OleDbConnection(MdbAccess.ConnectionString_UserMdb)
             cn.Open()
-            fa.Delete(keyCD, cn)
+            daLocal.Delete(keyCD, cn)
 
             cn.Close()
 
