@@ -279,9 +279,9 @@ Public Class FrmM0200
         spdMain_Sheet1.RowCount = 0
 
         ' Besides being hidden, the flag columns are kept at zero width.
-        spdMain_Sheet1.Columns(4).Width = 0
-        spdMain_Sheet1.Columns(5).Width = 0
-        spdMain_Sheet1.Columns(6).Width = 0
+        spdMain_Sheet1.Columns(colIndex.ADDKAFLG).Width = 0
+        spdMain_Sheet1.Columns(colIndex.UPDKAFLG).Width = 0
+        spdMain_Sheet1.Columns(colIndex.DELKAFLG).Width = 0
         showListData("")
 
     End Sub
@@ -465,7 +465,7 @@ Public Class FrmM0200
         ElseIf spdMain_Sheet1.ActiveRowIndex = spdMain_Sheet1.RowCount - 1 Then
 
             '最終行を削除する場合は１つ前を選択
-            selKey = spdMain_Sheet1.Cells(spdMain_Sheet1.ActiveRowIndex - 1, 0).Value & ""
+            selKey = spdMain_Sheet1.Cells(spdMain_Sheet1.ActiveRowIndex - 1, colIndex.KEYCD).Value & ""
         Else
 
             '最終行以外を削除する場合は　１つ下を選択（削除後は同位置に来る）
