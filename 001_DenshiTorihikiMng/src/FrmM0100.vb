@@ -448,8 +448,8 @@ Public Class FrmM0100
         spdMain_Sheet1.RowCount = 0
         ' Columns 5 and 6 hold DELFLG and the category code for the logic and stay hidden. Their
         ' width is also forced to 0.
-        spdMain_Sheet1.Columns(5).Width = 0
-        spdMain_Sheet1.Columns(6).Width = 0
+        spdMain_Sheet1.Columns(colIndex.DELFLG).Width = 0
+        spdMain_Sheet1.Columns(colIndex.BUNRUIKBN).Width = 0
 
 
         'コンボボックス：分類区分
