@@ -554,17 +554,17 @@ Public Class FrmM0100
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub showEditForm(ByVal mode As Enums.EditMode)
-        ' ActiveRowIndex can be -1 with no selection. strSeq then stays empty, and add mode opens
+        ' ActiveRowIndex can be -1 with no selection. strUserId then stays empty, and add mode opens
         ' with an empty ID.
-        Dim strSeq As String = ""
+        Dim strUserId As String = ""
 
         ' 選択行のユーザーIDを取得
         If spdMain_Sheet1.RowCount > 0 AndAlso spdMain_Sheet1.ActiveRowIndex >= 0 Then
-            strSeq = CStr(spdMain_Sheet1.Cells(spdMain_Sheet1.ActiveRowIndex, colIndex.USERID).Value & "")
+            strUserId = CStr(spdMain_Sheet1.Cells(spdMain_Sheet1.ActiveRowIndex, colIndex.USERID).Value & "")
         End If
 
         ' データが選択されていない場合、選択の確認メッセージ表示 ※新規追加モードの場合はチェック除外
-        If (mode = Enums.EditMode.editData OrElse mode = Enums.EditMode.copyAddData) AndAlso strSeq = "" Then
+        If (mode = Enums.EditMode.editData OrElse mode = Enums.EditMode.copyAddData) AndAlso strUserId = "" Then
             ' メッセージ表示
             ShowErrMessage(Me, "データがありません。", "選択の確認")
             Exit Sub
@@ -575,7 +575,7 @@ Public Class FrmM0100
             ' 処理区分
             frm.EditType = mode
             ' データID
-            frm.USERID = strSeq
+            frm.USERID = strUserId
 
             ' frm.USERID is read after the dialog closes, so a newly added or copied user becomes
             ' the selected row after the reload.
@@ -603,7 +603,7 @@ Public Class FrmM0100
     ''' <remarks></remarks>
     Private Sub deleteData()
         Dim selId As String
-        Dim strSeq As String = ""
+        Dim strUserId As String = ""
         ' データなしの場合
         If spdMain_Sheet1.RowCount <= 0 Then
             ' メッセージ表示
@@ -612,17 +612,17 @@ Public Class FrmM0100
         End If
         ' 選択行のユーザーIDを取得
         If spdMain_Sheet1.RowCount > 0 AndAlso spdMain_Sheet1.ActiveRowIndex >= 0 Then
-            strSeq = CStr(spdMain_Sheet1.Cells(spdMain_Sheet1.ActiveRowIndex, colIndex.USERID).Value & "")
+            strUserId = CStr(spdMain_Sheet1.Cells(spdMain_Sheet1.ActiveRowIndex, colIndex.USERID).Value & "")
         End If
         ' データが選択されていない場合、選択の確認メッセージ表示
-        If strSeq = "" Then
+        If strUserId = "" Then
             ' メッセージ表示
             ShowErrMessage(Me, "データがありません。", "選択の確認")
             Exit Sub
         End If
 
         ' ユーザーIDがUSEの場合、削除不可能
-        If strSeq = "USE" Then
+        If strUserId = "USE" Then
             ShowErrMessage(Me, "このユーザーは削除できません。", "削除チェック")
             Exit Sub
         End If
@@ -637,7 +637,7 @@ Public Class FrmM0100
         If chkDelDisp.Checked Then
             ' With deleted rows shown, the deleted user stays in the list, now greyed, and stays
             ' selected.
-            selId = strSeq
+            selId = strUserId
         Else
             ' Otherwise the deleted row disappears from the list. The next row is selected, or the
             ' previous row when the last row was deleted, or none when it was the only row.
@@ -658,13 +658,13 @@ Public Class FrmM0100
             con.Open()
 
             ' A failed update throws before the log line and before _updateFlg is set.
-            udao.UpdateDelflg(strSeq, "1", con)     '削除フラグ設定
+            udao.UpdateDelflg(strUserId, "1", con)     '削除フラグ設定
 
             con.Close()
 
             Dim output As String = String.Empty
 
-            output += "利用者情報論理削除　" + "利用者番号：" + strSeq
+            output += "利用者情報論理削除　" + "利用者番号：" + strUserId
             ' The log is written only after the flag update returned without an exception.
             Call Outputlog(Me, Me.Name, output)
         End Using
