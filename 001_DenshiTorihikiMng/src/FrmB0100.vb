@@ -961,13 +961,13 @@ Public Class FrmB0100
             Dim fi As New System.IO.FileInfo(filePath)
             Dim keyValue As String = ""
 
-            Dim lociDA As New LOCALINFODA
+            Dim daLocal As New LOCALINFODA
             '----------------------------
             'バックアップ日付読み込み
             '----------------------------
             Using ucnn As New OleDbConnection(ConnectionString_UserMdb)
                 ucnn.Open()
-                Dim ucDt As DataTable = lociDA.GetData("BACKUP_DT", ucnn)
+                Dim ucDt As DataTable = daLocal.GetData("BACKUP_DT", ucnn)
                 ' This requires a BACKUP_DT row in the user database. Without one, Rows(0) throws
                 ' and the Catch below reports it.
                 keyValue = ucDt.Rows(0)("KEYNAME") & ""
@@ -985,7 +985,7 @@ Public Class FrmB0100
                         keyValue = r1.ReadToEnd.Substring(0, 10)
                         If Utility.IsDate(keyValue) = False Then
                             ' A Date assigned to a String is formatted with the current culture, and
-                            ' CDate below parses it back. With no earlier date at all, tInt becomes
+                            ' CDate below parses it back. With no earlier date at all, warningDate becomes
                             ' today plus the warning days, so the first check never shows the message.
                             keyValue = nowD
                         End If
@@ -997,24 +997,24 @@ Public Class FrmB0100
             '----------------------------
             'システム設定マスタチェック
             '----------------------------
-            Dim beWD As String = Val(GlobalInfo.LOCALINFOList.GetName("BACKUP_WARNING_DAYS") & "")
+            Dim backupWarningDays As String = Val(GlobalInfo.LOCALINFOList.GetName("BACKUP_WARNING_DAYS") & "")
             ' The offset is capped at 99999 days, about 274 years, so AddDays stays inside the
             ' Date range even for a huge setting. A blank setting gives 0, so any backup older
             ' than today shows the message.
-            If Val(beWD) > 99999 Then
-                beWD = 99999
+            If Val(backupWarningDays) > 99999 Then
+                backupWarningDays = 99999
             End If
-            Dim tInt As Date = CDate(keyValue).AddDays(Val(beWD))
+            Dim warningDate As Date = CDate(keyValue).AddDays(Val(backupWarningDays))
             ' The comparison is strict. With BACKUP_WARNING_DAYS at 30, a backup 30 days ago gives
-            ' tInt equal to today and no message. A backup 31 days ago gives yesterday and shows
+            ' warningDate equal to today and no message. A backup 31 days ago gives yesterday and shows
             ' the message.
-            If tInt < nowD Then
+            If warningDate < nowD Then
                 'メッセージ
                 If first = True Then
-                    UICommon.MsgUtility.ShowInfoMessage(Me, "初回起動から" & beWD & "日以上バックアップが実行されていません。" & vbCrLf & vbCrLf _
+                    UICommon.MsgUtility.ShowInfoMessage(Me, "初回起動から" & backupWarningDays & "日以上バックアップが実行されていません。" & vbCrLf & vbCrLf _
                                                   & "データバックアップは、[設定]-[バックアップ]より実行ができます。", "バックアップのお知らせ")
                 Else
-                    UICommon.MsgUtility.ShowInfoMessage(Me, "前回のデータバックアップの実行から" & beWD & "日以上経過しております。" & vbCrLf _
+                    UICommon.MsgUtility.ShowInfoMessage(Me, "前回のデータバックアップの実行から" & backupWarningDays & "日以上経過しております。" & vbCrLf _
                                                   & " 前回：" & keyValue & vbCrLf & vbCrLf _
                                                   & "データバックアップは、[設定]-[バックアップ]より実行ができます。", "バックアップのお知らせ")
                 End If
@@ -1032,11 +1032,11 @@ Public Class FrmB0100
         ' Writes backupDt as BACKUP_DT in yyyy/MM/dd form, which is the form checkBackup reads,
         ' and copies the other fields from the existing row. Returns False after showing a message
         ' when that row is missing or no row is updated.
-        Dim mUP As LOCALINFODA = New LOCALINFODA
+        Dim daLocal As LOCALINFODA = New LOCALINFODA
 
         Using ucnn As New OleDbConnection(ConnectionString_UserMdb)
             ucnn.Open()
-            Dim ucDt As DataTable = mUP.GetData("BACKUP_DT", ucnn)
+            Dim ucDt As DataTable = daLocal.GetData("BACKUP_DT", ucnn)
             If ucDt.Rows.Count <= 0 Then
                 UICommon.MsgUtility.ShowErrMessage(Me, "システム設定にバックアップ実行日がありません。", "マスタの確認")
                 Return False
@@ -1055,7 +1055,7 @@ Public Class FrmB0100
             '更新者
             infoModel.UPDID = GlobalInfo.USERINFOList.ItemsByKey("USE").UPDID
 
-            If mUP.UpdateA0300(infoModel, ucnn) <= 0 Then
+            If daLocal.UpdateA0300(infoModel, ucnn) <= 0 Then
                 UICommon.MsgUtility.ShowErrMessage(Me, "更新に失敗しました。", "更新エラー")
 
                 Return False
