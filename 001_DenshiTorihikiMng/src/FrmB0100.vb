@@ -479,7 +479,7 @@ Public Class FrmB0100
                     '取引先
                     Dim TrName As String = Trim(.Cells(.ActiveRowIndex, 4).Value & "")
                     '電子取引番号
-                    Dim dFile As String = Trim(.Cells(.ActiveRowIndex, 0).Value & "")
+                    Dim denshiSeq As String = Trim(.Cells(.ActiveRowIndex, 0).Value & "")
                     'ファイル名
                     Dim fileName As String = Trim(.Cells(.ActiveRowIndex, 7).Value & "")
                     '電子取引ファイル帳簿パス
@@ -490,7 +490,7 @@ Public Class FrmB0100
                     Dim kind1Path As String = Path.Combine(cPath, TrKind)
                     Dim kind2Path As String = Path.Combine(kind1Path, TrDt)
                     Dim kind3Path As String = Path.Combine(kind2Path, TrName)
-                    Dim kind4Path As String = Path.Combine(kind3Path, dFile)
+                    Dim kind4Path As String = Path.Combine(kind3Path, denshiSeq)
                     Dim Path1 As String = Path.Combine(kind4Path, fileName)
 
                     If Not File.Exists(Path1) Then
@@ -676,7 +676,7 @@ Public Class FrmB0100
         Dim Cnn As New OleDbConnection
         Try
             Using pd As ProgressDialog = PrjCommonFunc.ShowProgressDialog(Me, "表示中です。" & vbCrLf & "しばらくお待ちください…", "")
-                Dim B0100Model As D01DENSHIDA = New D01DENSHIDA
+                Dim da As D01DENSHIDA = New D01DENSHIDA
 
                 'データベース接続設定（参照設定）
                 setDataSource_DataMdb()
@@ -684,7 +684,7 @@ Public Class FrmB0100
                 Cnn = CreateConnection(ConnectionString_DataMdb)
                 Cnn.Open()
 
-                Dim dt As DataTable = B0100Model.GetDataB0100(_seekModel, Cnn)
+                Dim dt As DataTable = da.GetDataB0100(_seekModel, Cnn)
 
                 '表示件数の表示
                 lblKenSuu.Text = "件数 ： " & dt.Rows.Count
@@ -790,12 +790,12 @@ Public Class FrmB0100
                     If Val(rDr("D02CNT") & "") > 0 Then
                         spdMain_Sheet1.Cells(spdRows, colIndex.RirekiUmu).Value = "●"
 
-                        Dim btnC16 As New ButtonCellType
-                        btnC16.Text = "履歴"
+                        Dim rirekiButton As New ButtonCellType
+                        rirekiButton.Text = "履歴"
                         ' Only rows with history get a button cell in column 16. The other rows
                         ' are locked and unfocusable there, so a button click in that column comes
                         ' only from rows that have history.
-                        spdMain_Sheet1.Cells(spdRows, colIndex.Rireki).CellType = btnC16
+                        spdMain_Sheet1.Cells(spdRows, colIndex.Rireki).CellType = rirekiButton
                     Else
                         spdMain_Sheet1.Cells(spdRows, colIndex.RirekiUmu).Value = String.Empty
                         spdMain_Sheet1.Cells(spdRows, colIndex.Rireki).CanFocus = False
