@@ -16,8 +16,7 @@ Public Class FrmB0100
     ''' <summary>スプレッドの列順のEnum</summary>
     Private Enum colIndex
         ''' <summary>
-        ''' The order here must match the designer's columns 0 to 16. ButtonClicked and showEditForm
-        ''' also use the raw indexes 0, 1, 3, 4, 7, 13, 15 and 16. Column 17 is a hidden button
+        ''' The order here must match the designer's columns 0 to 16. Column 17 is a hidden button
         ''' column with no member here.
         ''' </summary>
         Seq = 0       '0：シーケンス
@@ -460,11 +459,11 @@ Public Class FrmB0100
             End If
 
             '履歴表示フォーム表示処理
-            If spdMain_Sheet1.ActiveColumnIndex = 15 And spdMain_Sheet1.ActiveRowIndex >= 0 Then
+            If spdMain_Sheet1.ActiveColumnIndex = colIndex.Open And spdMain_Sheet1.ActiveRowIndex >= 0 Then
                 'ファイル表示　処理
                 With Me.spdMain_Sheet1
                     '削除チェック　●（2023/02/22）
-                    If Trim(.Cells(.ActiveRowIndex, 13).Value & "") = "●" Then
+                    If Trim(.Cells(.ActiveRowIndex, colIndex.DeleteFlg).Value & "") = "●" Then
                         ' Rows marked ● in column 13 are deleted entries. Their file is not opened
                         ' here and can only be reached through the history screen.
                         UICommon.MsgUtility.ShowWarningMessage(Me, "電子取引ファイルが削除されています。" & vbCrLf _
@@ -473,15 +472,15 @@ Public Class FrmB0100
                     End If
 
                     '区分
-                    Dim TrKind As String = Trim(.Cells(.ActiveRowIndex, 1).Value & "")
+                    Dim TrKind As String = Trim(.Cells(.ActiveRowIndex, colIndex.Kbn).Value & "")
                     '取引年月
-                    Dim TrDt As String = CType(.Cells(.ActiveRowIndex, 3).Value, DateTime).ToString("yyyyMM")
+                    Dim TrDt As String = CType(.Cells(.ActiveRowIndex, colIndex.TrDt).Value, DateTime).ToString("yyyyMM")
                     '取引先
-                    Dim TrName As String = Trim(.Cells(.ActiveRowIndex, 4).Value & "")
+                    Dim TrName As String = Trim(.Cells(.ActiveRowIndex, colIndex.Tr).Value & "")
                     '電子取引番号
-                    Dim denshiSeq As String = Trim(.Cells(.ActiveRowIndex, 0).Value & "")
+                    Dim denshiSeq As String = Trim(.Cells(.ActiveRowIndex, colIndex.Seq).Value & "")
                     'ファイル名
-                    Dim fileName As String = Trim(.Cells(.ActiveRowIndex, 7).Value & "")
+                    Dim fileName As String = Trim(.Cells(.ActiveRowIndex, colIndex.DFile).Value & "")
                     '電子取引ファイル帳簿パス
                     Dim cPath As String = GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH")
                     ' The stored file is looked up as DENSHI_CHOBO_SAVE_PATH\区分\取引年月
@@ -514,7 +513,7 @@ Public Class FrmB0100
                     'ファイルを開く
                     Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(Path2)
                 End With
-            ElseIf spdMain_Sheet1.ActiveColumnIndex = 16 And spdMain_Sheet1.ActiveRowIndex >= 0 Then
+            ElseIf spdMain_Sheet1.ActiveColumnIndex = colIndex.Rireki And spdMain_Sheet1.ActiveRowIndex >= 0 Then
                 showRirekiForm()
             End If
 
@@ -870,7 +869,7 @@ Public Class FrmB0100
         Dim Seq As Decimal = Nothing
         If mode <> Enums.EditMode.addData Then
             If Me.spdMain_Sheet1.ActiveRowIndex >= 0 Then
-                Seq = CDec(Val(Me.spdMain_Sheet1.Cells(Me.spdMain_Sheet1.ActiveRowIndex, 0).Value & ""))
+                Seq = CDec(Val(Me.spdMain_Sheet1.Cells(Me.spdMain_Sheet1.ActiveRowIndex, colIndex.Seq).Value & ""))
             End If
             If Seq = 0 Then
                 If mode = Enums.EditMode.editData Then
@@ -902,10 +901,10 @@ Public Class FrmB0100
                         Else
                             If .ActiveRowIndex = .RowCount - 1 Then
                                 '最終行の場合、１行上を再表示
-                                selectSeq = CDec(Val(Me.spdMain_Sheet1.Cells(Me.spdMain_Sheet1.ActiveRowIndex - 1, 0).Value & ""))
+                                selectSeq = CDec(Val(Me.spdMain_Sheet1.Cells(Me.spdMain_Sheet1.ActiveRowIndex - 1, colIndex.Seq).Value & ""))
                             Else
                                 '最終行以外はその行を選択（後の行が上がってくる）
-                                selectSeq = CDec(Val(Me.spdMain_Sheet1.Cells(Me.spdMain_Sheet1.ActiveRowIndex + 1, 0).Value & ""))
+                                selectSeq = CDec(Val(Me.spdMain_Sheet1.Cells(Me.spdMain_Sheet1.ActiveRowIndex + 1, colIndex.Seq).Value & ""))
                             End If
                         End If
                     End With
@@ -931,7 +930,7 @@ Public Class FrmB0100
         Dim Seq As Decimal = Nothing
 
         If Me.spdMain_Sheet1.ActiveRowIndex >= 0 Then
-            Seq = CDec(Val(Me.spdMain_Sheet1.Cells(Me.spdMain_Sheet1.ActiveRowIndex, 0).Value & ""))
+            Seq = CDec(Val(Me.spdMain_Sheet1.Cells(Me.spdMain_Sheet1.ActiveRowIndex, colIndex.Seq).Value & ""))
         End If
         ' This follows the same rule as showEditForm: a sequence of 0 means no row is selected.
         If Seq = 0 Then
