@@ -511,7 +511,7 @@ Public Class FrmB0100
                     File.Copy(Path1, Path2)
 
                     'ファイルを開く
-                    Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(Path2)
+                    System.Diagnostics.Process.Start(Path2)
                 End With
             ElseIf spdMain_Sheet1.ActiveColumnIndex = colIndex.Rireki And spdMain_Sheet1.ActiveRowIndex >= 0 Then
                 showRirekiForm()
@@ -611,7 +611,7 @@ Public Class FrmB0100
         '-----------
         lblVersion.Text = "Ver:" & PrjCommonFunc.AppVersion(My.Application.Info)
 
-        btnSetting.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        btnSetting.BackColor = Color.FromArgb(192, 255, 192)
 
         spdMain_Sheet1.RowCount = 0
         SpdUtility.CellSheetInit(spdMain, True, True, False)
@@ -671,7 +671,6 @@ Public Class FrmB0100
     ''' </summary>
     Private Sub setFormValue(selectSeq As Decimal)
 
-        Dim spdSearchRow As Integer = 0
         Dim Cnn As New OleDbConnection
         Try
             Using pd As ProgressDialog = PrjCommonFunc.ShowProgressDialog(Me, "表示中です。" & vbCrLf & "しばらくお待ちください…", "")
@@ -889,8 +888,6 @@ Public Class FrmB0100
             ' frmEdit.EditSeq is reselected.
             If ret = System.Windows.Forms.DialogResult.OK Then
                 If frmEdit.EditType = Enums.EditMode.deleteData Then
-                    Dim nowSeq As Decimal = -1
-                    Dim nowLastTrCd As String = ""
                     Dim selectSeq As Decimal = -1
                     With spdMain_Sheet1
                         ' After a delete, the list is reloaded around a neighbour: the next row,
