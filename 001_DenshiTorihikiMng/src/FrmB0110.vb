@@ -296,19 +296,19 @@ Public Class FrmB0110
         ' The blank first entry means no partner filter. For the partners, the code and the shown
         ' text are the same trimmed name.
         cmbTr.Add("", "")
-        Dim obj As New D01DENSHIDA
+        Dim da As New D01DENSHIDA
 
         Dim dt As DataTable
         'DBアクセス準備
-        Dim SeqConn As New OleDb.OleDbConnection
+        Dim cn As New OleDb.OleDbConnection
         MdbAccess.setDataSource_DataMdb()
-        SeqConn = MdbAccess.CreateConnection(MdbAccess.ConnectionString_DataMdb)
-        SeqConn.Open()
+        cn = MdbAccess.CreateConnection(MdbAccess.ConnectionString_DataMdb)
+        cn.Open()
 
         Try
-            dt = obj.GetTrData(SeqConn)
+            dt = da.GetTrData(cn)
         Finally
-            SeqConn.Close()
+            cn.Close()
         End Try
 
         For Each row As DataRow In dt.Rows
@@ -375,8 +375,7 @@ Public Class FrmB0110
             chk.Visible = False
         Else
             If chk.Text.Length > 6 Then
-                Dim cap As String = Mid(chk.Text, 1, 6)
-                chk.Text = cap
+                chk.Text = Mid(chk.Text, 1, 6)
             End If
         End If
     End Sub
