@@ -381,58 +381,58 @@ Public Class FrmB0110
     End Sub
 
     Private Sub setFormValue()
-        Dim p1 As D01DENSHIDA.B0100SeekModel = Me.EditSeekModel
-        If p1 Is Nothing Then
-            p1 = New D01DENSHIDA.B0100SeekModel
+        Dim seekModel As D01DENSHIDA.B0100SeekModel = Me.EditSeekModel
+        If seekModel Is Nothing Then
+            seekModel = New D01DENSHIDA.B0100SeekModel
         End If
         ' Zero means no number was entered. getFormValue turns a blank field into 0.
-        If p1.Seq > 0 Then
-            txtSeq.Text = p1.Seq
+        If seekModel.Seq > 0 Then
+            txtSeq.Text = seekModel.Seq
         End If
 
-        chkKbn(p1.Kbn)
+        chkKbn(seekModel.Kbn)
         ' Setting chkAll here does not run changedChkKind because the guard is still set, so the
         ' kind boxes are set explicitly below.
-        chkAll.Checked = p1.AllChk
+        chkAll.Checked = seekModel.AllChk
 
         ' A saved kind list restores exactly those boxes. An empty list makes every box follow the
         ' restored すべて state.
-        If p1.Kind.Count > 0 Then
-            chkKind(p1.Kind)
+        If seekModel.Kind.Count > 0 Then
+            chkKind(seekModel.Kind)
         Else
             changedChkKind()
         End If
         ' Zero means no date was set. The stored number is eight digits in yyyyMMdd form, and the
         ' format 0000/00/00 puts slashes between year, month and day for the date control.
-        If Val(p1.TrDtS & "") > 0 Then
-            Me.txtTrDtS.Value = p1.TrDtS.ToString("0000/00/00")
+        If Val(seekModel.TrDtS & "") > 0 Then
+            Me.txtTrDtS.Value = seekModel.TrDtS.ToString("0000/00/00")
         End If
-        If Val(p1.TrDtE & "") > 0 Then
-            Me.txtTrDtE.Value = p1.TrDtE.ToString("0000/00/00")
+        If Val(seekModel.TrDtE & "") > 0 Then
+            Me.txtTrDtE.Value = seekModel.TrDtE.ToString("0000/00/00")
         End If
 
-        Me.cmbTr.SelectedValue = p1.Tr
-        txtKinS.Value = p1.KinS
+        Me.cmbTr.SelectedValue = seekModel.Tr
+        txtKinS.Value = seekModel.KinS
         ' Text is restored after Value from the saved text, so a field left empty stays empty
         ' instead of showing the 0 that Val gave the model.
-        txtKinS.Text = p1.KinSText
+        txtKinS.Text = seekModel.KinSText
 
-        txtKinE.Value = p1.KinE
-        txtKinE.Text = p1.KinEText
+        txtKinE.Value = seekModel.KinE
+        txtKinE.Text = seekModel.KinEText
 
-        txtKeyword.Text = p1.KeyWord
-        txtKeyWordRireki.Text = p1.KeyWord_Rireki
+        txtKeyword.Text = seekModel.KeyWord
+        txtKeyWordRireki.Text = seekModel.KeyWord_Rireki
 
         Dim JyunList As UICommon.GcComboBoxEx() = {cmbJyun1, cmbJyun2, cmbJyun3, cmbJyun4}
         ' Jyun must hold at most four codes, one per combo, or JyunList(i) goes out of range.
         ' getFormValue keeps it within that limit.
-        For i As Integer = 0 To p1.Jyun.Count - 1
-            JyunList(i).SelectedCode = p1.Jyun(i)
+        For i As Integer = 0 To seekModel.Jyun.Count - 1
+            JyunList(i).SelectedCode = seekModel.Jyun(i)
         Next
 
 
         ' Only "0" leaves deleted records hidden. Any other value checks the box.
-        If p1.DelFlg = "0" Then
+        If seekModel.DelFlg = "0" Then
             chkDelFlg.Checked = False
         Else
             chkDelFlg.Checked = True
@@ -476,30 +476,30 @@ Public Class FrmB0110
     End Function
 
     Private Function getFormValue() As D01DENSHIDA.B0100SeekModel
-        Dim p1 As New D01DENSHIDA.B0100SeekModel
-        p1.Seq = Val(txtSeq.Text & "")
+        Dim seekModel As New D01DENSHIDA.B0100SeekModel
+        seekModel.Seq = Val(txtSeq.Text & "")
 
-        p1.Kbn = getChkKbnData()
-        p1.AllChk = chkAll.Checked
-        p1.Kind = getChkKindData()
+        seekModel.Kbn = getChkKbnData()
+        seekModel.AllChk = chkAll.Checked
+        seekModel.Kind = getChkKindData()
         If Val(Me.txtTrDtS.Value) > 0 Then
             ' Stores the date as an eight-digit yyyyMMdd number, which setFormValue turns back
             ' into a slash-separated date.
-            p1.TrDtS = Val(Me.txtTrDtS.Value2.ToString("yyyyMMdd"))
+            seekModel.TrDtS = Val(Me.txtTrDtS.Value2.ToString("yyyyMMdd"))
         End If
         If Val(Me.txtTrDtE.Value) > 0 Then
-            p1.TrDtE = Val(Me.txtTrDtE.Value2.ToString("yyyyMMdd"))
+            seekModel.TrDtE = Val(Me.txtTrDtE.Value2.ToString("yyyyMMdd"))
         End If
-        p1.Tr = Trim(Me.cmbTr.SelectedValue & "")
+        seekModel.Tr = Trim(Me.cmbTr.SelectedValue & "")
 
-        p1.KinS = Val(txtKinS.Value & "")
-        p1.KinSText = Trim(txtKinS.Text & "")
+        seekModel.KinS = Val(txtKinS.Value & "")
+        seekModel.KinSText = Trim(txtKinS.Text & "")
 
-        p1.KinE = Val(txtKinE.Value & "")
-        p1.KinEText = Trim(txtKinE.Text & "")
+        seekModel.KinE = Val(txtKinE.Value & "")
+        seekModel.KinEText = Trim(txtKinE.Text & "")
 
-        p1.KeyWord = Trim(Me.txtKeyword.Text & "")
-        p1.KeyWord_Rireki = Trim(Me.txtKeyWordRireki.Text & "")
+        seekModel.KeyWord = Trim(Me.txtKeyword.Text & "")
+        seekModel.KeyWord_Rireki = Trim(Me.txtKeyWordRireki.Text & "")
 
         Dim JyunList As UICommon.GcComboBoxEx() = {cmbJyun1, cmbJyun2, cmbJyun3, cmbJyun4}
         ' Blank and repeated sort keys are dropped and the order of the rest is kept. For example,
@@ -508,90 +508,90 @@ Public Class FrmB0110
         For i As Integer = 0 To JyunList.Length - 1
             Dim jyunTemp As String = Trim(JyunList(i).SelectedCode & "")
             If jyunTemp <> "" Then
-                If Not (p1.Jyun.Contains(jyunTemp)) Then
-                    p1.Jyun.Add(jyunTemp)
+                If Not (seekModel.Jyun.Contains(jyunTemp)) Then
+                    seekModel.Jyun.Add(jyunTemp)
                 End If
             End If
         Next
 
         If Me.chkDelFlg.Checked Then
-            p1.DelFlg = "1"
+            seekModel.DelFlg = "1"
         Else
-            p1.DelFlg = "0"
+            seekModel.DelFlg = "0"
         End If
-        Return p1
+        Return seekModel
     End Function
 
     Private Function getChkKindData() As List(Of String)
-        Dim p1 As New List(Of String)
+        Dim kindList As New List(Of String)
         If chkKind1.Checked Then
-            p1.Add(chkKind1.Text)
+            kindList.Add(chkKind1.Text)
         End If
         If chkKind2.Checked Then
-            p1.Add(chkKind2.Text)
+            kindList.Add(chkKind2.Text)
         End If
         If chkKind3.Checked Then
-            p1.Add(chkKind3.Text)
+            kindList.Add(chkKind3.Text)
         End If
         If chkKind4.Checked Then
-            p1.Add(chkKind4.Text)
+            kindList.Add(chkKind4.Text)
         End If
         If chkKind5.Checked Then
-            p1.Add(chkKind5.Text)
+            kindList.Add(chkKind5.Text)
         End If
         If chkKind6.Checked Then
-            p1.Add(chkKind6.Text)
+            kindList.Add(chkKind6.Text)
         End If
         If chkKind7.Checked Then
-            p1.Add(chkKind7.Text)
+            kindList.Add(chkKind7.Text)
         End If
         If chkKind8.Checked Then
-            p1.Add(chkKind8.Text)
+            kindList.Add(chkKind8.Text)
         End If
         If chkKind9.Checked Then
-            p1.Add(chkKind9.Text)
+            kindList.Add(chkKind9.Text)
         End If
         If chkKind10.Checked Then
-            p1.Add(chkKind10.Text)
+            kindList.Add(chkKind10.Text)
         End If
 
-        Return p1
+        Return kindList
     End Function
     Private Sub chkKind(ByVal chkList As List(Of String))
-        For Each p1 As String In chkList
+        For Each kind As String In chkList
             ' Kinds are matched by label text, so a saved kind whose name has since changed checks
             ' no box.
-            If Me.chkKind1.Text = p1 Then
+            If Me.chkKind1.Text = kind Then
                 Me.chkKind1.Checked = True
             End If
-            If Me.chkKind2.Text = p1 Then
+            If Me.chkKind2.Text = kind Then
                 Me.chkKind2.Checked = True
             End If
-            If Me.chkKind2.Text = p1 Then
+            If Me.chkKind2.Text = kind Then
                 chkKind2.Checked = True
             End If
-            If Me.chkKind3.Text = p1 Then
+            If Me.chkKind3.Text = kind Then
                 chkKind3.Checked = True
             End If
-            If Me.chkKind4.Text = p1 Then
+            If Me.chkKind4.Text = kind Then
                 chkKind4.Checked = True
             End If
-            If Me.chkKind5.Text = p1 Then
+            If Me.chkKind5.Text = kind Then
                 chkKind5.Checked = True
             End If
-            If Me.chkKind6.Text = p1 Then
+            If Me.chkKind6.Text = kind Then
                 chkKind6.Checked = True
             End If
-            If Me.chkKind7.Text = p1 Then
+            If Me.chkKind7.Text = kind Then
                 chkKind7.Checked = True
             End If
-            If Me.chkKind8.Text = p1 Then
+            If Me.chkKind8.Text = kind Then
                 chkKind8.Checked = True
             End If
-            If Me.chkKind9.Text = p1 Then
+            If Me.chkKind9.Text = kind Then
                 chkKind9.Checked = True
             End If
-            If Me.chkKind10.Text = p1 Then
+            If Me.chkKind10.Text = kind Then
                 chkKind10.Checked = True
             End If
         Next
@@ -621,19 +621,19 @@ Public Class FrmB0110
     End Sub
 
     Private Function getChkKbnData() As List(Of String)
-        Dim p1 As New List(Of String)
+        Dim kbnList As New List(Of String)
         If chkUri.Checked Then
-            p1.Add("売手")
+            kbnList.Add("売手")
         End If
         ' Stored as 買手 alone, without the （支払分） shown on the checkbox, which chkKbn expects.
         If chkKai.Checked Then
-            p1.Add("買手")
+            kbnList.Add("買手")
         End If
-        Return p1
+        Return kbnList
     End Function
     Private Sub chkKbn(ByVal chkList As List(Of String))
-        For Each p1 As String In chkList
-            Select Case p1
+        For Each kbn As String In chkList
+            Select Case kbn
                 ' Only these two labels are recognised, and any other entry is ignored. The labels
                 ' match what getChkKbnData saves.
                 Case "売手"
