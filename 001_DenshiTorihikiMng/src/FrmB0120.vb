@@ -22,7 +22,6 @@ Public Class FrmB0120
     Private _beforeTrDt As String = String.Empty
     Private _beforeTr As String = String.Empty
     Private _beforeKin As String = String.Empty
-    Private _beforeKind As String = String.Empty
 
     ''' <summary>
     ''' Holds the record as loaded. Edit, delete and the view button build the existing file's
@@ -186,41 +185,40 @@ Public Class FrmB0120
         Try
 
             ' ファイル選択画面コントロール生成
-            Dim ofdz As OpenFileDialog = New OpenFileDialog()
+            Dim ofd As OpenFileDialog = New OpenFileDialog()
 
             ' 初期表示ディレクトリ設定
-            Dim appPath As String = String.Empty
 
             ' Reopens in the folder of the previously picked file while it still exists; otherwise
             ' starts at the desktop.
             If Trim(txtRefFilePath.Text & "") <> String.Empty Then
                 If File.Exists(Trim(txtRefFilePath.Text & "")) = True Then
-                    ofdz.InitialDirectory = Directory.GetParent(Trim(txtRefFilePath.Text & "")).FullName
+                    ofd.InitialDirectory = Directory.GetParent(Trim(txtRefFilePath.Text & "")).FullName
                 Else
-                    ofdz.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+                    ofd.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
                 End If
             Else
-                ofdz.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+                ofd.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
             End If
 
             ' フィルタ設定
-            ofdz.Filter = "すべてのファイル(*.*)|*.*"
-            ofdz.FilterIndex = 0
+            ofd.Filter = "すべてのファイル(*.*)|*.*"
+            ofd.FilterIndex = 0
 
             'タイトル設定
-            ofdz.Title = "読み込むファイルを選択してください"
+            ofd.Title = "読み込むファイルを選択してください"
 
             ' ダイアログを閉じる前に現在のディレクトリを復元
-            ofdz.RestoreDirectory = True
+            ofd.RestoreDirectory = True
 
             ' パスが存在するかのチェックを行う
-            ofdz.CheckPathExists = True
+            ofd.CheckPathExists = True
 
             ' 選択ファイルの表示
-            If ofdz.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
                 ' Picking a file rebuilds the archived name with the new extension.
-                txtRefFilePath.Text = ofdz.FileName
+                txtRefFilePath.Text = ofd.FileName
                 '登録ファイルテキスト編集
                 txtFile.Text = Path.GetFileName(Trim(txtRefFilePath.Text & ""))
 
@@ -469,9 +467,9 @@ Public Class FrmB0120
                 For Each dropFile As String In e.Data.GetData(DataFormats.FileDrop)
                     ' Only the first dropped item is examined, matching DragDrop, and a folder
                     ' refuses the drop.
-                    Dim bFolder As FileAttributes = File.GetAttributes(dropFile)
+                    Dim attr As FileAttributes = File.GetAttributes(dropFile)
                     ' フォルダならドラッグを許可しない
-                    If (bFolder And FileAttributes.Directory) = FileAttributes.Directory Then
+                    If (attr And FileAttributes.Directory) = FileAttributes.Directory Then
                         Flg = False
                     End If
                     Exit For
@@ -539,10 +537,10 @@ Public Class FrmB0120
             Dim szSeq As String = _rireki.D02DENSHISEQ.ToString
             Dim sziFileName As String = _rireki.D02DENSHINM
 
-            Dim denhishiBaseDir As String = GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH")
+            Dim denshiBaseDir As String = GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH")
 
             ' 電子取引平積フォルダパス結合
-            Dim srcPath As String = Path.Combine(denhishiBaseDir, szCategory)
+            Dim srcPath As String = Path.Combine(denshiBaseDir, szCategory)
             srcPath = Path.Combine(srcPath, sziDate)
             srcPath = Path.Combine(srcPath, szTr)
             srcPath = Path.Combine(srcPath, szSeq)
@@ -1178,7 +1176,7 @@ Public Class FrmB0120
 
                         '電子帳票保存パス取得
                         ' フォルダ名設定
-                        Dim denhishiBaseDir As String = GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH")
+                        Dim denshiBaseDir As String = GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH")
 
                         '閲覧用ファイルのパス設定
                         Dim szCategory As String = data.D01KBN
@@ -1195,7 +1193,7 @@ Public Class FrmB0120
                         ' Archive layout is base\side\yyyyMM\partner\sequence\file, e.g.
                         ' base\売手\<month>\ABC\12\<name>. Folders use the two-character side from
                         ' getKbnData, while the file name uses the one-character form.
-                        Dim sziSeq As String = Path.Combine(denhishiBaseDir, szCategory, sziDate, szTr, szSeq)
+                        Dim sziSeq As String = Path.Combine(denshiBaseDir, szCategory, sziDate, szTr, szSeq)
                         Dim dFilePath As String = Path.Combine(sziSeq, sziFileName)
 
                         If _editType = Enums.EditMode.editData Then
@@ -1211,14 +1209,14 @@ Public Class FrmB0120
                             Dim H_SziFileName As String = _rireki.D02DENSHINM
 
                             ' 電子取引平積パス結合
-                            Dim H_SziSeq As String = Path.Combine(denhishiBaseDir, H_SzCategory, H_SziDate, H_SzTr, H_SzSeq)
+                            Dim H_SziSeq As String = Path.Combine(denshiBaseDir, H_SzCategory, H_SziDate, H_SzTr, H_SzSeq)
                             Dim H_DPath As String = Path.Combine(H_SziSeq, H_SziFileName)
 
                             ' 電子取引履歴平積パスのカテゴリ名設定
                             Dim D_SzHokan As String = _rireki.D02SEQ.ToString
 
                             ' 電子取引履歴パス結合
-                            Dim D_SziHokan As String = Path.Combine(denhishiBaseDir, "rireki", H_SzCategory, H_SziDate, H_SzTr, D_SzHokan)
+                            Dim D_SziHokan As String = Path.Combine(denshiBaseDir, "rireki", H_SzCategory, H_SziDate, H_SzTr, D_SzHokan)
                             Dim D_DPath As String = Path.Combine(D_SziHokan, H_SziFileName)
 
 
@@ -1403,7 +1401,7 @@ Public Class FrmB0120
 
                     '電子帳票保存パス取得
                     ' フォルダ名設定
-                    Dim denhishiBaseDir As String = GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH")
+                    Dim denshiBaseDir As String = GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH")
 
                     '閲覧用ファイルのパス設定
                     Dim szCategory As String = _rireki.D02KBN
@@ -1416,14 +1414,14 @@ Public Class FrmB0120
                     Dim sziFileName As String = _rireki.D02DENSHINM
 
                     ' 電子取引平積パス結合
-                    Dim H_SziSeq As String = Path.Combine(denhishiBaseDir, szCategory, sziDate, szTr, szSeq)
+                    Dim H_SziSeq As String = Path.Combine(denshiBaseDir, szCategory, sziDate, szTr, szSeq)
                     Dim H_DPath As String = Path.Combine(H_SziSeq, sziFileName)
 
                     ' 平積データパスのカテゴリ名設定
                     Dim szHokan As String = _rireki.D02SEQ.ToString
 
                     ' 電子取引履歴パス結合
-                    Dim D_SziHokan As String = Path.Combine(denhishiBaseDir, "rireki", szCategory, sziDate, szTr, szHokan)
+                    Dim D_SziHokan As String = Path.Combine(denshiBaseDir, "rireki", szCategory, sziDate, szTr, szHokan)
                     Dim D_DPath As String = Path.Combine(D_SziHokan, sziFileName)
 
 
@@ -1654,11 +1652,11 @@ Public Class FrmB0120
         Dim excludedFile As String = GlobalInfo.LOCALINFOList.GetName("EXCLUDED_FILE")
         ' An empty EXCLUDED_FILE setting lets every extension through.
         If excludedFile.Length > 0 Then
-            Dim txtExceptExts As String() = excludedFile.Split(CChar(","))
+            Dim exceptExts As String() = excludedFile.Split(CChar(","))
             Dim szExt As String = Path.GetExtension(Trim(txtFile.Text & ""))
-            For Each szTxtExts As String In txtExceptExts
+            For Each exceptExt As String In exceptExts
                 '登録ファイルの拡張子が（拡張子不許可ファイルＣＳＶ）のピックアップファイル（"FORMAT_EXT　＝ .{0}"（引数（.で）囲った要素に置き換え））と一致していた場合エラー
-                If szExt.ToLower = String.Format(FORMAT_EXT, szTxtExts).ToLower Then
+                If szExt.ToLower = String.Format(FORMAT_EXT, exceptExt).ToLower Then
                     MsgUtility.ShowWarningMessage(Me, String.Format("登録ファイルに登録できないファイルが指定されました。 " & vbCrLf & "登録できない拡張子　：　{0}", Trim(excludedFile & "")), "入力チェック")
                     txtFile.Focus()
                     Return False
@@ -1678,11 +1676,11 @@ Public Class FrmB0120
         End If
 
         '電子帳票保存パス
-        Dim denhishiBaseDir As String = GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH")
+        Dim denshiBaseDir As String = GlobalInfo.LOCALINFOList.GetName("DENSHI_CHOBO_SAVE_PATH")
 
         '電子帳票保存パス
         ' フォルダ名設定（ルート）
-        Dim dirPath As String = Path.Combine(denhishiBaseDir, getKbnData())
+        Dim dirPath As String = Path.Combine(denshiBaseDir, getKbnData())
 
 
         ' フォルダ名設定（カテゴリー）日付
@@ -1698,8 +1696,8 @@ Public Class FrmB0120
         dirPath = Path.Combine(dirPath, Trim(txtDFile.Text & ""))
 
         ' Only the base folder must exist; the folders below it are created during registration.
-        If Not Directory.Exists(Trim(denhishiBaseDir & "")) Then
-            MsgUtility.ShowWarningMessage(Me, String.Format("電子取引ファイルの保存先のフォルダが存在しません。" & vbCrLf & "　保存先フォルダ　：　{0}", Trim(denhishiBaseDir & "")), "存在チェック")
+        If Not Directory.Exists(Trim(denshiBaseDir & "")) Then
+            MsgUtility.ShowWarningMessage(Me, String.Format("電子取引ファイルの保存先のフォルダが存在しません。" & vbCrLf & "　保存先フォルダ　：　{0}", Trim(denshiBaseDir & "")), "存在チェック")
             txtFile.Focus()
             Return False
         End If
