@@ -569,8 +569,7 @@ Public Class FrmB0120
             File.Copy(srcPath, dstPath, True)
 
             ' 電子取引ファイル起動
-            Dim p As Process
-            p = Process.Start(dstPath)
+            Process.Start(dstPath)
 
         Catch ex As Exception
             MsgUtility.ShowErrMessage(Me, "予期せぬエラーが発生しました" & vbCrLf &
@@ -933,8 +932,7 @@ Public Class FrmB0120
                         Else
                             ' A zero or missing stored date leaves the date field at today, as set
                             ' by formInit.
-                            Dim dt_tmp As String = Val(.Item("D01TRDT") & "").ToString("0000/00/00")
-                            txtTrDt.Value = CDate(dt_tmp)
+                            txtTrDt.Value = CDate(Val(.Item("D01TRDT") & "").ToString("0000/00/00"))
                         End If
                         '取引先
                         cmbTr.Text = Trim(.Item("D01TR") & "")
@@ -1801,16 +1799,14 @@ Public Class FrmB0120
         End If
 
         ' ディレクトリ直下のすべてのファイルの読み込み属性を解除する
-        Dim fileArray As FileInfo() = dirInfo.GetFiles()
-        For Each file As FileInfo In fileArray
+        For Each file As FileInfo In dirInfo.GetFiles()
             If (file.Attributes And FileAttributes.ReadOnly) = FileAttributes.ReadOnly Then
                 file.Attributes = FileAttributes.Normal
             End If
         Next
 
         ' 再帰的に呼び出し
-        Dim childDir As DirectoryInfo() = dirInfo.GetDirectories()
-        For Each child As DirectoryInfo In childDir
+        For Each child As DirectoryInfo In dirInfo.GetDirectories()
             resetReadOnlyAttr(child)
         Next
 
