@@ -288,7 +288,6 @@ Public Class SqlAccess
         Try
             connection.Open()
             Dim command As New SqlCommand
-            Dim adapter As SqlDataReader
 
             command.Connection = connection
             command.CommandType = CommandType.StoredProcedure
@@ -302,7 +301,7 @@ Public Class SqlAccess
                 command.Parameters.Item(item.keyOrder).Value = item.argVal
             Next
             '' Update DataBase
-            adapter = command.ExecuteReader
+            command.ExecuteReader()
             ''
             command.Dispose()
         Catch ex As Exception
@@ -320,7 +319,7 @@ Public Class SqlAccess
         Try
             connection.Open()
             Dim command As New SqlCommand
-            Dim adapter As SqlDataReader
+            Dim reader As SqlDataReader
             Dim ReturnValue As Integer
             Dim IsSucceeded As Boolean
 
@@ -344,10 +343,10 @@ Public Class SqlAccess
             command.Parameters.Add("ReturnValue", SqlDbType.Int)
             command.Parameters("ReturnValue").Direction = ParameterDirection.ReturnValue
             '' Update DataBase
-            adapter = command.ExecuteReader
+            reader = command.ExecuteReader
             ' The reader must be closed before the ReturnValue parameter is filled in; reading it
             ' earlier gives no value.
-            adapter.Close()
+            reader.Close()
             ''
             IsSucceeded = False
             ReturnValue = DirectCast(command.Parameters("ReturnValue").Value, Integer)
