@@ -146,16 +146,16 @@ Public Class SqlAccess
             Try
 
                 enId = Common.Security.Cryptography.DESCrypt.EncryptString(id, cryptKey)
-                ' Cuts out the whole "User ID=...;" pair: tempB starts at the key and is cut after
+                ' Cuts out the whole "User ID=...;" pair: fromPair starts at the key and is cut after
                 ' its first ";". If it is the last pair, the tail is dropped along with the ";"
                 ' before it.
-                Dim tempA As String = connectionString.Substring(0, idIdx)
-                Dim tempB As String = connectionString.Substring(idIdx)
-                Dim keyIdx As Integer = tempB.ToUpper.IndexOf(";")
-                If keyIdx >= 0 Then
-                    connectionString = tempA & tempB.Substring(keyIdx + 1)
+                Dim before As String = connectionString.Substring(0, idIdx)
+                Dim fromPair As String = connectionString.Substring(idIdx)
+                Dim semicolonIdx As Integer = fromPair.ToUpper.IndexOf(";")
+                If semicolonIdx >= 0 Then
+                    connectionString = before & fromPair.Substring(semicolonIdx + 1)
                 Else
-                    connectionString = tempA.TrimEnd(";"c)
+                    connectionString = before.TrimEnd(";"c)
                 End If
             Catch ex As Exception
                 enId = ""
@@ -173,13 +173,13 @@ Public Class SqlAccess
             Try
 
                 enPw = Common.Security.Cryptography.DESCrypt.EncryptString(pw, cryptKey)
-                Dim tempA As String = connectionString.Substring(0, passKeyIdx)
-                Dim tempB As String = connectionString.Substring(passKeyIdx)
-                Dim keyIdx As Integer = tempB.ToUpper.IndexOf(";")
-                If keyIdx >= 0 Then
-                    connectionString = tempA & tempB.Substring(keyIdx + 1)
+                Dim before As String = connectionString.Substring(0, passKeyIdx)
+                Dim fromPair As String = connectionString.Substring(passKeyIdx)
+                Dim semicolonIdx As Integer = fromPair.ToUpper.IndexOf(";")
+                If semicolonIdx >= 0 Then
+                    connectionString = before & fromPair.Substring(semicolonIdx + 1)
                 Else
-                    connectionString = tempA.TrimEnd(";"c)
+                    connectionString = before.TrimEnd(";"c)
                 End If
             Catch ex As Exception
                 enPw = ""
