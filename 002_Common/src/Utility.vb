@@ -25,8 +25,7 @@ Public Class Utility
     End Function
 
     Public Shared Function RightB(s As String, n As Integer) As String
-        Dim len As Integer = LenB(s)
-        If n >= len Then Return s & ""
+        If n >= LenB(s) Then Return s & ""
         ' 末尾から全角文字の途中で切れる場合はその文字を含めない
         Dim result As String = ""
         Dim count As Integer = 0
