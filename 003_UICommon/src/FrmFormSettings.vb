@@ -112,15 +112,15 @@ Public Class FrmFormSettings
                 With mrsList_Sheet1
                     '削除チェックがONの行を探す
                     If Trim(.Cells(r - 1, CInt(listCol.chk)).Value & "") = "True" Then
-                        Dim sarpe As XmlElement
+                        Dim settingsElement As XmlElement
                         Using sr As New StreamReader(fileName)
                             xmlDoc.Load(sr)
                         End Using
                         '設定情報ノード取得
-                        sarpe = xmlDoc.DocumentElement
+                        settingsElement = xmlDoc.DocumentElement
 
                         '画面情報削除
-                        removeFormNode(Trim(.Cells(r - 1, CInt(listCol.id)).Value & ""), sarpe)
+                        removeFormNode(Trim(.Cells(r - 1, CInt(listCol.id)).Value & ""), settingsElement)
 
                         'ファイル保存
                         xmlDoc.Save(fileName)
