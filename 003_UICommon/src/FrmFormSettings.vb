@@ -391,7 +391,7 @@ Public Class FrmFormSettings
 
                 ' Rows are filled in file order and then sorted by screen ID, so row indexes no
                 ' longer match node order.
-                mrsList_Sheet1.SortRows(1, True, False)
+                mrsList_Sheet1.SortRows(listCol.id, True, False)
                 SpdUtility.SetAndShowActiveCell(mrsList, 0, 0)
                 mrsList.ResumeLayout(True)
                 mrsList.Focus()
