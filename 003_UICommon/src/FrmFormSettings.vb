@@ -268,7 +268,6 @@ Public Class FrmFormSettings
 
     Private Sub showTerminalListData()
         Dim ProgressDialog As ProgressDialog = New ProgressDialog
-        Dim dispRowCount As Integer = 0
 
         Try
             ' データを表示する
