@@ -449,9 +449,7 @@ Public Class FrmFormSettings
 
         ' GetElementsByTagName matches form elements at any depth, while deletion only matches
         ' children of the root.
-        Dim nodes As XmlNodeList = xmlDoc.GetElementsByTagName("form")
-
-        Return nodes
+        Return xmlDoc.GetElementsByTagName("form")
 
     End Function
 
@@ -467,9 +465,7 @@ Public Class FrmFormSettings
         ' The name is placed inside single quotes in the XPath. A name containing an apostrophe
         ' makes the expression invalid and it throws. Only direct children of the root element are
         ' matched.
-        Dim nodes As XmlNodeList = settingsElement.SelectNodes("form[@name='" & formName & "']")
-
-        Return nodes
+        Return settingsElement.SelectNodes("form[@name='" & formName & "']")
     End Function
 
 
